@@ -34,6 +34,15 @@ Namespace RenroVik
             _outlookApplication = TryCast(application, Outlook._Application)
         End Sub
 
+        Public Sub OnStartupComplete(ByRef custom As System.Array) Implements Extensibility.IDTExtensibility2.OnStartupComplete
+            If _outlookApplication Is Nothing Then Return
+            _outlookExplorer = _outlookApplication.ActiveExplorer()
+            AddHandler _outlookExplorer.SelectionChange, AddressOf outlookExplorer_SelectionChange
+            _customPanel = New ucMyPanel()
+            _panelManager = New PanelManager(FindOutlookWindow(), SIBLING_WINDOW_CLASS)
+            _panelManager.ShowBarControl(_customPanel)
+        End Sub
+
         Public Sub OnDisconnection(ByVal disconnectMode As Extensibility.ext_DisconnectMode, ByRef custom As System.Array) Implements Extensibility.IDTExtensibility2.OnDisconnection
         End Sub
 

@@ -192,7 +192,7 @@ Partial Public Class ucMyPanel
             StringHelper(sbTmp, strTmp, DELIVERED_TO, RECEIVED)
             StringHelper(sbTmp, strTmp, RECEIVED, FROM)
             StringHelper(sbTmp, strTmp, CONTENT_TYPE, SUBJECT)
-            StringHelper(sbTmp, strTmp, MESSAGE_ID, DATE)
+            StringHelper(sbTmp, strTmp, MESSAGE_ID, [DATE])
             StringHelper(sbTmp, strTmp, X_SA_POLL_ID, X_SA_USERIDNR)
             StringHelper(sbTmp, strTmp, X_SA_USERIDNR, RECEIVED_SPF)
             StringHelper(sbTmp, strTmp, RECEIVED_SPF, X_SA_CRIP)

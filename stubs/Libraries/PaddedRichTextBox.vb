@@ -1,0 +1,60 @@
+' Stand-in for the outside control library (MyControls), which is not served: a RichTextBox whose
+' text sits BorderWidth in from a frame line FixedSingleLineWidth wide in FixedSingleLineColor.
+Namespace MyControls
+
+    Public Class PaddedRichTextBox
+        Inherits RichTextBox
+
+        Private Const WM_PAINT As Integer = &HF
+        Private _borderWidth As Integer
+        Private _lineWidth As Integer = 1
+
+        Public Sub New()
+            MyBase.BorderStyle = Windows.Forms.BorderStyle.None
+        End Sub
+
+        ''' <summary>Colour of the space between the frame line and the text.</summary>
+        Public Property BorderColor() As Color = Color.Transparent
+        Public Property FixedSingleLineColor() As Color = Color.Black
+
+        Public Property BorderWidth() As Integer
+            Get
+                Return _borderWidth
+            End Get
+            Set(ByVal value As Integer)
+                _borderWidth = value
+                ApplyPadding()
+            End Set
+        End Property
+
+        Public Property FixedSingleLineWidth() As Integer
+            Get
+                Return _lineWidth
+            End Get
+            Set(ByVal value As Integer)
+                _lineWidth = value
+                ApplyPadding()
+            End Set
+        End Property
+
+        Private Sub ApplyPadding()
+            Dim inset As Integer = _borderWidth + _lineWidth
+            Padding = New Padding(inset)
+            SelectAll()
+            SelectionIndent = inset
+            SelectionRightIndent = inset
+            [Select](0, 0)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            MyBase.WndProc(m)
+            If m.Msg <> WM_PAINT OrElse _lineWidth <= 0 OrElse Not IsHandleCreated Then Return
+            Using g As Graphics = Graphics.FromHwnd(Handle), pen As New Pen(FixedSingleLineColor, _lineWidth)
+                Dim half As Single = _lineWidth / 2.0F
+                g.DrawRectangle(pen, half, half, Width - _lineWidth, Height - _lineWidth)
+            End Using
+        End Sub
+    End Class
+
+End Namespace
