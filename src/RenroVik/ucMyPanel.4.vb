@@ -277,7 +277,7 @@ Partial Public Class ucMyPanel
         errorStatus = False
         postText = "xml=<verifyUserExists><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass></verifyUserExists>"
 
-        requestUrl = "https://www.renrovik.com/api/verifyUserExists"
+        requestUrl = RENROVIK_API & "verifyUserExists"
         dataUnverified = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, unverified_ProgressBar)
 
         ' call to the custom delegate
@@ -351,7 +351,7 @@ Partial Public Class ucMyPanel
 
         postText = postText & "<sortfield>" & XmlEscape(unverified_sortField) & "</sortfield><order>" & XmlEscape(unverified_sortOrder) & "</order></listUnverified>"
 
-        requestUrl = "https://www.renrovik.com/api/listUnverified"
+        requestUrl = RENROVIK_API & "listUnverified"
         dataUnverified = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, unverified_ProgressBar, "Unverlifie:listUnverified()")
 
         ' call to the custom delegate
@@ -382,7 +382,7 @@ Partial Public Class ucMyPanel
         '' Method to set up a retrieve request to the API - returns the html message from the mail server
 
         postText = "xml=<retrieve><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><messageidnr>" & XmlEscape(messageidnr) & "</messageidnr></retrieve>"
-        requestUrl = "https://www.renrovik.com/api/retrieve"
+        requestUrl = RENROVIK_API & "retrieve"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, unverified_ProgressBar, "Unverlifie:retrieve")
         ' call to the custom delegate
         Dim retrieveCallback As New delThreadSafeRetrieveCallback(AddressOf handleRetrieveData)
@@ -411,7 +411,7 @@ Partial Public Class ucMyPanel
     Private Sub authMessageidnr(ByVal messageidnr As String)
         '' Method to call an authorisation on the API used on unverified e-mail which adds the sender and all similar addresses listed to the whitelist
         postText = "xml=<authMessageidnr><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><messageidnr>" & XmlEscape(messageidnr) & "</messageidnr></authMessageidnr>"
-        requestUrl = "https://www.renrovik.com/api/authMessageidnr"
+        requestUrl = RENROVIK_API & "authMessageidnr"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, unverified_ProgressBar, "Unverlifie:authMessageidnr")
 
         ' call to the custom delegate
@@ -449,7 +449,7 @@ Partial Public Class ucMyPanel
     Private Sub deleteUnverified(ByVal messageidnr As String)
         '' Method to set up a call on the API to delete an unverified message
         postText = "xml=<deleteUnverified><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><messageidnr>" & XmlEscape(messageidnr) & "</messageidnr></deleteUnverified>"
-        requestUrl = "https://www.renrovik.com/api/deleteUnverified"
+        requestUrl = RENROVIK_API & "deleteUnverified"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, unverified_ProgressBar, "Unverlifie:deleteUnverified")
 
         ' call to the custom delegate
@@ -491,7 +491,7 @@ Partial Public Class ucMyPanel
         ' even when it is empty.
         postText = "xml=<getSenders><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><status>" & XmlEscape(statusTextSenders) & "</status><offset>" & offsetSenders.ToString & "</offset><limit>" & 20.ToString & "</limit><match>" & XmlEscape(senders_searchText) & "</match><sortfield>" & XmlEscape(senders_sortField) & "</sortfield><order>" & XmlEscape(senders_sortOrder) & "</order></getSenders>"
 
-        requestUrl = "https://www.renrovik.com/api/getSenders"
+        requestUrl = RENROVIK_API & "getSenders"
         dataSenders = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:getSenders")
 
         ' call to the custom delegate
@@ -521,7 +521,7 @@ Partial Public Class ucMyPanel
     Private Sub authEmail()
         transferStart(sender_progressbar, sender_txtStatus)
         postText = "xml=<authEmail><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><email>" & XmlEscape(senders_searchText) & "</email></authEmail>"
-        requestUrl = "https://www.renrovik.com/api/authEmail"
+        requestUrl = RENROVIK_API & "authEmail"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:authEmail")
         ' call to the custom delegate
         Dim handleAuthoriseEmail As New delThreadSafeHandleAuthoriseEmailCallback(AddressOf handleAuthoriseEmailComplete)
@@ -557,7 +557,7 @@ Partial Public Class ucMyPanel
     Private Sub blockSender()
         transferStart(sender_progressbar, sender_txtStatus)
         postText = "xml=<blockSender><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><email>" & XmlEscape(senders_searchText) & "</email></blockSender>"
-        requestUrl = "https://www.renrovik.com/api/blockSender"
+        requestUrl = RENROVIK_API & "blockSender"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:BlockSender")
         ' call to the custom delegate
         Dim handleBlockSender As New delThreadSafeHandleBlockSenderCallback(AddressOf handleBlockSenderComplete)
@@ -592,7 +592,7 @@ Partial Public Class ucMyPanel
     Private Sub removeSender()
         transferStart(sender_progressbar, sender_txtStatus)
         postText = "xml=<removeSender><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><email>" & XmlEscape(senders_searchText) & "</email></removeSender>"
-        requestUrl = "https://www.renrovik.com/api/removeSender"
+        requestUrl = RENROVIK_API & "removeSender"
         Dim tmpDS As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:RemoveSender")
         ' call to the custom delegate
         Dim handleRemoveSender As New delThreadSafeHandleRemoveSenderCallback(AddressOf handleRemoveSenderComplete)

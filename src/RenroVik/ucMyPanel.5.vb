@@ -38,7 +38,7 @@ Partial Public Class ucMyPanel
                     & "<order>" & domains_sortOrder & "</order>" _
                     & "</getDomains>"
 
-        requestUrl = "https://www.renrovik.com/api/getDomains"
+        requestUrl = RENROVIK_API & "getDomains"
 
         ' This blocks the calling thread until the server answers. The result is kept in
         ' dataDomains so the handler can read it after Invoke.
@@ -94,7 +94,7 @@ Partial Public Class ucMyPanel
         & "<domain>" & domains_searchText & "</domain>" _
         & "</addAuthorizedDomain>"
 
-        requestUrl = "https://www.renrovik.com/api/addAuthorizedDomain"
+        requestUrl = RENROVIK_API & "addAuthorizedDomain"
 
         ' The DataSet is passed to the handler through Invoke rather than kept in a field.
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:addAuthorizedDomain")
@@ -140,7 +140,7 @@ Partial Public Class ucMyPanel
                 & "<domain>" & domains_searchText & "</domain>" _
                 & "</blockDomain>"
 
-        requestUrl = "https://www.renrovik.com/api/blockDomain"
+        requestUrl = RENROVIK_API & "blockDomain"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:blockDomain")
 
@@ -179,7 +179,7 @@ Partial Public Class ucMyPanel
              & "<domain>" & domains_searchText & "</domain>" _
              & "</removeDomain>"
 
-        requestUrl = "https://www.renrovik.com/api/removeDomain"
+        requestUrl = RENROVIK_API & "removeDomain"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:removeDomain")
 
@@ -224,7 +224,7 @@ Partial Public Class ucMyPanel
                     & "<order>" & MailingLists_sortOrder & "</order>" _
                     & "</getMailingLists>"
 
-        requestUrl = "https://www.renrovik.com/api/getMailingLists"
+        requestUrl = RENROVIK_API & "getMailingLists"
 
         dataMailingLists = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "Mailing lists:getMailingLists")
 
@@ -268,7 +268,7 @@ Partial Public Class ucMyPanel
         & "<friendlyName>" & "test" & "</friendlyName>" _
         & "</addAuthorizedMailingList>"
 
-        requestUrl = "https://www.renrovik.com/api/addAuthorizedMailingList"
+        requestUrl = RENROVIK_API & "addAuthorizedMailingList"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "Mailing lists:addAuthMailingList")
 
@@ -310,7 +310,7 @@ Partial Public Class ucMyPanel
                 & "<mailingList>" & MailingLists_searchText & "</mailingList>" _
                 & "</blockMailingList>"
 
-        requestUrl = "https://www.renrovik.com/api/blockMailingList"
+        requestUrl = RENROVIK_API & "blockMailingList"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "Mailing lists:blockMailingList")
 
@@ -350,7 +350,7 @@ Partial Public Class ucMyPanel
                    & "<mailingList>" & MailingLists_searchText & "</mailingList>" _
                    & "</removeMailingList>"
 
-        requestUrl = "https://www.renrovik.com/api/removeMailingList"
+        requestUrl = RENROVIK_API & "removeMailingList"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "Mailing lists:removeMailingList")
 
@@ -393,7 +393,7 @@ Partial Public Class ucMyPanel
                 & "<order>" & SubAddresses_sortOrder & "</order>" _
                 & "</getSubAddresses>"
 
-        requestUrl = "https://www.renrovik.com/api/getSubAddresses"
+        requestUrl = RENROVIK_API & "getSubAddresses"
 
         dataSubAddresses = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "SUB Address:getSubAddresses")
 
@@ -436,7 +436,7 @@ Partial Public Class ucMyPanel
         & "<subAddress>" & SubAddresses_searchText & "</subAddress>" _
         & "</addSubAddress>"
 
-        requestUrl = "https://www.renrovik.com/api/addSubAddress"
+        requestUrl = RENROVIK_API & "addSubAddress"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sub_progressBar, "SUB Address:addSubAddress")
 
@@ -483,7 +483,7 @@ Partial Public Class ucMyPanel
                 & "</blockSubAddress>"
 
 
-        requestUrl = "https://www.renrovik.com/api/blockSubAddress"
+        requestUrl = RENROVIK_API & "blockSubAddress"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sub_progressBar, "SUB Address:blockSubAddress")
 
@@ -524,7 +524,7 @@ Partial Public Class ucMyPanel
         & "<subAddress>" & SubAddresses_searchText & "</subAddress>" _
         & "</removeSubAddress>"
 
-        requestUrl = "https://www.renrovik.com/api/removeSubAddress"
+        requestUrl = RENROVIK_API & "removeSubAddress"
 
         Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sub_progressBar, "SUB Address:removeSubAddress")
 

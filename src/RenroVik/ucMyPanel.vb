@@ -66,8 +66,8 @@ Partial Public Class ucMyPanel
     Private Const MAX_ROW_RETURN_SENDER As Integer = 20
     Private Const MAX_ROW_RETURN_MAILING As Integer = 20
 
-    'API service to communicate with the server
-    Private Const RENROVIK_API As String = "https://www.mailfilter.example/api/"
+    'API service to communicate with the server: its base address, from the settings
+    Private ReadOnly RENROVIK_API As String = My.Settings.RENROVIK_API
 
     'Constants defines status of panel
     Private Const TRANSFER As Integer = 1

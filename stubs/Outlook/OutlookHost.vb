@@ -37,6 +37,7 @@ Public Class ExplorerWindow
 
     Private ReadOnly _addIn As IDTExtensibility2
     Private _custom As Array = New Object() {}
+    Private _started As Boolean
 
     Public Event SelectionChange() Implements Explorer.SelectionChange
 
@@ -59,6 +60,9 @@ Public Class ExplorerWindow
 
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
+        ' Mono raises Shown twice; Outlook completes its start once.
+        If _started Then Return
+        _started = True
         _addIn.OnStartupComplete(_custom)
     End Sub
 
