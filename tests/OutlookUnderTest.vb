@@ -1,0 +1,191 @@
+Imports System.Configuration
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+Imports RenroVik.RenroVik
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The stand-in Outlook with the add-in, started in this process as Outlook starts it, on one UI
+''' thread the tests share; message boxes are read and closed as they open.
+''' </summary>
+Public NotInheritable Class OutlookUnderTest
+    Implements IDisposable
+
+    Public Const API_KEY As String = "key-1", LOGIN As String = "user-1", PASSWORD As String = "pass-1"
+    Private Shared _ui As Control
+    Private Shared _current As OutlookUnderTest
+    Private Shared ReadOnly _closed As New HashSet(Of Form)
+    Public Shared ReadOnly Settings As ApplicationSettingsBase = CType(GetType(Connect).Assembly.GetType("RenroVik.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
+    Public ReadOnly Boxes As New List(Of String)
+    Public Window As ExplorerWindow
+    Public Panel As ucMyPanel
+    Public Service As MailFilterService
+
+    ''' <summary>Starts the UI thread once (not in a Shared Sub New: its lambdas would wait for the type's initialization).</summary>
+    Private Shared Sub StartUserInterface()
+        If _ui IsNot Nothing Then Return
+        Dim ready As New ManualResetEventSlim()
+        Dim ui As New Thread(Sub()
+                                 Try
+                                     _ui = New Control()
+                                     _ui.CreateControl()
+                                 Catch ex As Exception
+                                     T(ex.ToString())
+                                 End Try
+                                 ready.Set()
+                                 Application.Run()
+                             End Sub)
+        ui.IsBackground = True
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        ready.Wait()
+        Dim closer As New Thread(AddressOf CloseMessageBoxes)
+        closer.IsBackground = True
+        closer.Start()
+    End Sub
+
+    ''' <summary>Starts the service on a folder of the given messages (none: no service), then Outlook; with saved, the account is saved first.</summary>
+    Public Sub New(ByVal saved As Boolean, ParamArray messages() As String)
+        StartUserInterface()
+        Dim port As Integer = FreePort()
+        If messages.Length > 0 Then
+            Dim folder As String = Path.Combine(Path.GetTempPath(), "renrovik-" & Guid.NewGuid().ToString("N"))
+            Directory.CreateDirectory(folder)
+            For i As Integer = 0 To messages.Length - 1
+                File.WriteAllText(Path.Combine(folder, (1001 + i) & ".eml"), messages(i))
+            Next
+            Service = New MailFilterService(API_KEY, LOGIN, PASSWORD, folder)
+            Service.Start(port)
+        End If
+        Settings("RENROVIK_API") = "http://127.0.0.1:" & port & "/api/"
+        Settings("APIKey") = If(saved, API_KEY, "")
+        Settings("Username") = If(saved, LOGIN, "")
+        Settings("Password") = If(saved, PASSWORD, "")
+        Settings.Save()
+        _current = Me
+        Run(Sub()
+                Window = New ExplorerWindow(GetType(Connect).Assembly.Location)
+                Window.Show()
+            End Sub)
+        WaitFor(Function() Window.Controls.OfType(Of ucMyPanel)().Any())
+        Panel = Run(Function() Window.Controls.OfType(Of ucMyPanel)().First())
+    End Sub
+
+    ''' <summary>A message in a form the service reads.</summary>
+    Public Shared Function Mail(ByVal from As String, ByVal subject As String, ByVal day As Integer, Optional ByVal body As String = "Hello.") As String
+        Return "From: " & from & vbCrLf & "To: me@mailfilter.test" & vbCrLf & "Subject: " & subject & vbCrLf &
+            "Date: " & day.ToString("00") & " Dec 2026 10:00:00 +0000" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & body & vbCrLf
+    End Function
+
+    Private Shared Function FreePort() As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        Return port
+    End Function
+
+    Private Shared Sub CloseMessageBoxes()
+        Dim textField As FieldInfo = GetType(MessageBox).GetNestedType("MessageBoxForm", BindingFlags.NonPublic).GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Do
+            Thread.Sleep(50)
+            Try
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If box.GetType().Name <> "MessageBoxForm" OrElse Not box.Visible OrElse _closed.Contains(box) Then Continue For
+                    _closed.Add(box)
+                    SyncLock _current.Boxes
+                        _current.Boxes.Add(CStr(textField.GetValue(box)))
+                    End SyncLock
+                    box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+                Next
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Sub
+
+    Public Shared Sub Run(ByVal action As Action)
+        _ui.Invoke(action)
+    End Sub
+
+    Public Shared Function Run(Of T)(ByVal read As Func(Of T)) As T
+        Return CType(_ui.Invoke(read), T)
+    End Function
+
+    ''' <summary>Does the action on the UI thread without waiting, as a user's click that may open a message box.</summary>
+    Public Shared Sub Post(ByVal action As Action)
+        _ui.BeginInvoke(action)
+    End Sub
+
+    Public Shared Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal what As String = "the condition")
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(20)
+        While Not Run(condition)
+            If DateTime.Now > deadline Then Throw New TimeoutException("Timed out waiting for " & what)
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    Public Sub WaitForBox(ByVal text As String)
+        WaitFor(Function() Boxes.Contains(text), "the message """ & text & """ (seen: " & String.Join(" | ", Boxes) & ")")
+    End Sub
+
+    Public Function Find(Of T As Control)(ByVal name As String) As T
+        Return Run(Function() CType(Panel.Controls.Find(name, True).Single(), T))
+    End Function
+
+    Public Sub Click(ByVal button As String)
+        Dim target As Button = Find(Of Button)(button)
+        Post(Sub() target.PerformClick())
+    End Sub
+
+    ''' <summary>The first column of each row of the named list.</summary>
+    Public Function Rows(ByVal list As String) As String()
+        Dim view As ListView = Find(Of ListView)(list)
+        Return Run(Function() view.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+    End Function
+
+    ''' <summary>Focuses and selects the row, then clicks it as the mouse would.</summary>
+    Public Sub ClickRow(ByVal list As String, ByVal index As Integer)
+        Dim view As ListView = Find(Of ListView)(list)
+        Post(Sub()
+                 view.Focus()
+                 view.Items(index).Selected = True
+                 view.Items(index).Focused = True
+                 Raise(view, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+             End Sub)
+    End Sub
+
+    Public Sub ClickColumn(ByVal list As String, ByVal column As Integer)
+        Dim view As ListView = Find(Of ListView)(list)
+        Post(Sub() Raise(view, "OnColumnClick", New ColumnClickEventArgs(column)))
+    End Sub
+
+    Public Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>Selects the outer tab with this name, and the inner one when given, as a click on their headers would.</summary>
+    Public Sub ShowTab(ByVal outer As String, Optional ByVal inner As String = Nothing)
+        Dim tabs As TabControl = Find(Of TabControl)("tbRenroVik")
+        Dim page As TabPage = Find(Of TabPage)(outer)
+        Post(Sub()
+                 tabs.Focus()
+                 tabs.SelectedTab = page
+             End Sub)
+        If inner Is Nothing Then Return
+        Dim innerTabs As TabControl = Find(Of TabControl)("TabControl2")
+        Dim innerPage As TabPage = Find(Of TabPage)(inner)
+        Post(Sub()
+                 innerTabs.Focus()
+                 innerTabs.SelectedTab = innerPage
+             End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub() Window.Close())
+        If Service IsNot Nothing Then Service.Stop()
+    End Sub
+End Class

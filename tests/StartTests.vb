@@ -1,0 +1,67 @@
+Imports System.Reflection
+Imports RenroVik.RenroVik
+
+''' <summary>Jobs 1, 2 and 11: the add-in started in the stand-in Outlook, its settings at start, and its keys.</summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub Job01_StartInOutlookDocksThePanelBesideTheMailViewAndShutdownTakesItAway()
+        Using outlook As New OutlookUnderTest(False)
+            Dim panel As ucMyPanel = outlook.Panel
+            OutlookUnderTest.Run(Sub()
+                                     Assert.Same(outlook.Window, panel.Parent)
+                                     Assert.Equal(DockStyle.Right, panel.Dock)
+                                     Assert.True(panel.Visible)
+                                     Assert.Contains(outlook.Window.Controls.Cast(Of Control)(), Function(c) c.GetType().Name = "rctrl_renwnd32")
+                                 End Sub)
+            Dim handler As FieldInfo = GetType(ExplorerWindow).GetField("SelectionChangeEvent", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.NotNull(handler.GetValue(outlook.Window))
+            OutlookUnderTest.Run(Sub() outlook.Window.Close())
+            OutlookUnderTest.Run(Sub()
+                                     Assert.True(panel.IsDisposed)
+                                     Assert.Null(panel.Parent)
+                                 End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job02_OnlyConfigureIsEnabledWithoutSavedSettingsAndEveryTabWithThem()
+        Using outlook As New OutlookUnderTest(False)
+            Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
+            OutlookUnderTest.WaitFor(Function() tabs.SelectedTab.Name = "tabConfig")
+            Assert.Equal({"tabConfig"}, OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray()))
+        End Using
+        Using outlook As New OutlookUnderTest(True)
+            Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
+            Assert.True(OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().All(Function(p) p.Enabled)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job11_BackspaceRemovesTheLastCharacterAndTabMovesThroughTheConfigureBoxes()
+        Using outlook As New OutlookUnderTest(False)
+            Dim user As TextBox = outlook.Find(Of TextBox)("txtUsername")
+            Dim order As String() = {"txtPassword", "configure_btnSave", "configure_btnClear", "txtUsername"}
+            OutlookUnderTest.Run(Sub()
+                                     user.Text = "user-1x"
+                                     user.Focus()
+                                 End Sub)
+            Assert.True(PressKey(Keys.Back))
+            Assert.Equal("user-1", OutlookUnderTest.Run(Function() user.Text))
+            For Each name As String In order
+                Assert.True(PressKey(Keys.Tab))
+                Dim target As Control = outlook.Find(Of Control)(name)
+                Assert.True(OutlookUnderTest.Run(Function() target.Focused), name & " focused")
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>A key press as the message loop hands it on, through the thread's message filters; True when one kept it.</summary>
+    Private Shared Function PressKey(ByVal key As Keys) As Boolean
+        Return OutlookUnderTest.Run(Function()
+                                        Dim press As Message = Message.Create(IntPtr.Zero, &H100, New IntPtr(key), IntPtr.Zero)
+                                        Return Application.FilterMessage(press)
+                                    End Function)
+    End Function
+
+End Class
