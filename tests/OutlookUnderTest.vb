@@ -30,12 +30,8 @@ Public NotInheritable Class OutlookUnderTest
         If _ui IsNot Nothing Then Return
         Dim ready As New ManualResetEventSlim()
         Dim ui As New Thread(Sub()
-                                 Try
-                                     _ui = New Control()
-                                     _ui.CreateControl()
-                                 Catch ex As Exception
-                                     T(ex.ToString())
-                                 End Try
+                                 _ui = New Control()
+                                 _ui.CreateControl()
                                  ready.Set()
                                  Application.Run()
                              End Sub)
