@@ -37,6 +37,23 @@ Namespace MyControls
             End Set
         End Property
 
+        ''' <summary>
+        ''' Mono's RichTextBox can fail to read the font at the caret (a NullReferenceException
+        ''' inside it); the box's own font stands in then.
+        ''' </summary>
+        Public Shadows Property SelectionFont() As Font
+            Get
+                Try
+                    Return If(MyBase.SelectionFont, Font)
+                Catch ex As NullReferenceException
+                    Return Font
+                End Try
+            End Get
+            Set(ByVal value As Font)
+                MyBase.SelectionFont = value
+            End Set
+        End Property
+
         Private Sub ApplyPadding()
             Dim inset As Integer = _borderWidth + _lineWidth
             Padding = New Padding(inset)

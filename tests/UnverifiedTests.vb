@@ -1,0 +1,95 @@
+Imports RenroVik.RenroVik
+Imports RenroVik.Tests.OutlookUnderTest
+
+''' <summary>Jobs 3 to 6 and 12: the account's configuration and the Unverified tab, against the stand-in service.</summary>
+Public Class UnverifiedTests
+
+    ''' <summary>Seventeen messages, one a day, each from its own sender.</summary>
+    Private Shared Function Seventeen() As String()
+        Return Enumerable.Range(1, 17).Select(Function(d) Mail("Sender " & d & " <s" & d & "@site" & d & ".test>", "Subject " & d.ToString("00"), d, "<p>Body " & d & "</p>")).ToArray()
+    End Function
+
+    Private Shared Sub Configure(ByVal outlook As OutlookUnderTest, ByVal password As String)
+        Run(Sub()
+                outlook.Find(Of CheckBox)("cb_enable_API").Checked = True
+                outlook.Find(Of TextBox)("txtAPIKey").Text = API_KEY
+                outlook.Find(Of TextBox)("txtUsername").Text = LOGIN
+                outlook.Find(Of TextBox)("txtPassword").Text = password
+            End Sub)
+        outlook.Click("configure_btnSave")
+    End Sub
+
+    Private Shared Function EnabledTabs(ByVal outlook As OutlookUnderTest) As String()
+        Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
+        Return Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub Job03_SaveStoresTheAccountChecksItAndOpensTheUnverifiedList()
+        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
+            Configure(outlook, PASSWORD)
+            Dim status As TextBox = outlook.Find(Of TextBox)("lblStatus")
+            WaitFor(Function() status.Text = "Success: Saved RenroVik configuration settings.", "the saved status")
+            Assert.Equal({API_KEY, LOGIN, PASSWORD}, {Settings("APIKey"), Settings("Username"), Settings("Password")})
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 1, "the unverified list")
+            Assert.Equal(3, EnabledTabs(outlook).Length)
+            Assert.Equal("tabUnverified", Run(Function() outlook.Find(Of TabControl)("tbRenroVik").SelectedTab.Name))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job03_AWrongAccountLocksTheTabsAnEmptyBoxIsRefusedAndClearEmptiesAll()
+        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
+            Configure(outlook, "wrong")
+            outlook.WaitForBox("Error : Invalid API key, login or password.")
+            WaitFor(Function() EnabledTabs(outlook).SequenceEqual({"tabConfig"}), "the tabs locked")
+            Run(Sub() outlook.Find(Of TextBox)("txtPassword").Text = "")
+            outlook.Click("configure_btnSave")
+            outlook.WaitForBox("Please enter your RenroVik configuration settings and click Save.")
+            Run(Sub() outlook.Find(Of CheckBox)("cb_enable_API").Checked = True)
+            outlook.Click("configure_btnClear")
+            WaitFor(Function() CStr(Settings("Username")) = "" AndAlso CStr(Settings("APIKey")) = "", "the settings cleared")
+            Assert.Equal({"", "", ""}, Run(Function() {"txtAPIKey", "txtUsername", "txtPassword"}.Select(Function(n) outlook.Find(Of TextBox)(n).Text).ToArray()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job04_TheUnverifiedListPagesShowsSearchesAndSorts()
+        Using outlook As New OutlookUnderTest(False, Seventeen())
+            Configure(outlook, PASSWORD)
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 15, "the first page")
+            Assert.Equal("""Sender 17"" <s17@site17.test>", outlook.Rows("unverified_listviewMail")(0))
+            Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
+            WaitFor(Function() detail.Text.Contains("Body 17"), "the first message's detail")
+            Assert.StartsWith("From: Sender 17 <s17@site17.test>" & vbCrLf & "To: me@mailfilter.test" & vbCrLf & "Received: ", Run(Function() detail.Text))
+            Assert.Contains("Subject: Subject 17", Run(Function() detail.Text))
+            Assert.DoesNotContain("<p>", Run(Function() detail.Text))
+            Assert.True(Run(Function()
+                                detail.Select(0, 5)
+                                Return detail.SelectionFont.Bold
+                            End Function))
+
+            outlook.ClickRow("unverified_listviewMail", 2)
+            WaitFor(Function() detail.Text.Contains("Body 15"), "the clicked message's detail")
+
+            Dim pager As Control = outlook.Find(Of Panel)("unverified_panelPage")
+            WaitFor(Function() pager.Controls.Count > 0, "the pager")
+            Dim nextPage As Label = Run(Function() CType(pager.Controls(0).Controls.Find("btnNext", True)(0), Label))
+            Post(Sub() Raise(nextPage, "OnClick", EventArgs.Empty))
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 2 AndAlso detail.Text.Contains("Body 2"), "the second page")
+
+            outlook.ClickColumn("unverified_listviewMail", 1)
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").FirstOrDefault() = """Sender 1"" <s1@site1.test>" AndAlso detail.Text.Contains("Body 1"), "sorted by subject, ascending")
+            outlook.ClickColumn("unverified_listviewMail", 1)
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").FirstOrDefault() = """Sender 17"" <s17@site17.test>" AndAlso detail.Text.Contains("Body 17"), "sorted by subject, descending")
+
+            Run(Sub()
+                    outlook.Find(Of ComboBox)("unverified_comboSearch").SelectedIndex = 2
+                    outlook.Find(Of TextBox)("unverified_txtSearch").Text = "Subject 05"
+                End Sub)
+            outlook.Click("unverified_btnSearch")
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").SequenceEqual({"""Sender 5"" <s5@site5.test>"}), "the search")
+        End Using
+    End Sub
+
+End Class
