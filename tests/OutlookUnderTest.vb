@@ -30,6 +30,7 @@ Public NotInheritable Class OutlookUnderTest
         If _ui IsNot Nothing Then Return
         Dim ready As New ManualResetEventSlim()
         Dim ui As New Thread(Sub()
+                                 AddHandler Application.ThreadException, Sub(sender, e) _current.Boxes.Add("Exception: " & e.Exception.Message)
                                  _ui = New Control()
                                  _ui.CreateControl()
                                  ready.Set()
@@ -180,8 +181,25 @@ Public NotInheritable Class OutlookUnderTest
              End Sub)
     End Sub
 
+    ''' <summary>Ticks the API-key box, fills the account with this password and clicks Save.</summary>
+    Public Sub Configure(ByVal password As String)
+        Run(Sub()
+                Find(Of CheckBox)("cb_enable_API").Checked = True
+                Find(Of TextBox)("txtAPIKey").Text = API_KEY
+                Find(Of TextBox)("txtUsername").Text = LOGIN
+                Find(Of TextBox)("txtPassword").Text = password
+            End Sub)
+        Click("configure_btnSave")
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        Run(Sub() Window.Close())
+        Thread.Sleep(500)
+        Dim hook As IMessageFilter = CType(GetType(ucMyPanel).GetField("m_objHook", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Panel), IMessageFilter)
+        Run(Sub()
+                ' The panel's keyboard hook outlives it; the next panel in this process must get the keys.
+                Application.RemoveMessageFilter(hook)
+                If Not Window.IsDisposed Then Window.Close()
+            End Sub)
         If Service IsNot Nothing Then Service.Stop()
     End Sub
 End Class

@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports RenroVik.RenroVik
+Imports RenroVik.Tests.OutlookUnderTest
 
 ''' <summary>Jobs 1, 2 and 11: the add-in started in the stand-in Outlook, its settings at start, and its keys.</summary>
 Public Class StartTests
@@ -31,7 +32,7 @@ Public Class StartTests
             OutlookUnderTest.WaitFor(Function() tabs.SelectedTab.Name = "tabConfig")
             Assert.Equal({"tabConfig"}, OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray()))
         End Using
-        Using outlook As New OutlookUnderTest(True)
+        Using outlook As New OutlookUnderTest(True, Mail("Alice <alice@example.org>", "Lunch", 7))
             Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
             Assert.True(OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().All(Function(p) p.Enabled)))
         End Using

@@ -9,16 +9,6 @@ Public Class UnverifiedTests
         Return Enumerable.Range(1, 17).Select(Function(d) Mail("Sender " & d & " <s" & d & "@site" & d & ".test>", "Subject " & d.ToString("00"), d, "<p>Body " & d & "</p>")).ToArray()
     End Function
 
-    Private Shared Sub Configure(ByVal outlook As OutlookUnderTest, ByVal password As String)
-        Run(Sub()
-                outlook.Find(Of CheckBox)("cb_enable_API").Checked = True
-                outlook.Find(Of TextBox)("txtAPIKey").Text = API_KEY
-                outlook.Find(Of TextBox)("txtUsername").Text = LOGIN
-                outlook.Find(Of TextBox)("txtPassword").Text = password
-            End Sub)
-        outlook.Click("configure_btnSave")
-    End Sub
-
     Private Shared Function EnabledTabs(ByVal outlook As OutlookUnderTest) As String()
         Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
         Return Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray())
@@ -27,7 +17,7 @@ Public Class UnverifiedTests
     <Fact>
     Public Sub Job03_SaveStoresTheAccountChecksItAndOpensTheUnverifiedList()
         Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
-            Configure(outlook, PASSWORD)
+            outlook.Configure(PASSWORD)
             Dim status As TextBox = outlook.Find(Of TextBox)("lblStatus")
             WaitFor(Function() status.Text = "Success: Saved RenroVik configuration settings.", "the saved status")
             Assert.Equal({API_KEY, LOGIN, PASSWORD}, {Settings("APIKey"), Settings("Username"), Settings("Password")})
@@ -40,7 +30,7 @@ Public Class UnverifiedTests
     <Fact>
     Public Sub Job03_AWrongAccountLocksTheTabsAnEmptyBoxIsRefusedAndClearEmptiesAll()
         Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
-            Configure(outlook, "wrong")
+            outlook.Configure("wrong")
             outlook.WaitForBox("Error : Invalid API key, login or password.")
             WaitFor(Function() EnabledTabs(outlook).SequenceEqual({"tabConfig"}), "the tabs locked")
             Run(Sub() outlook.Find(Of TextBox)("txtPassword").Text = "")
@@ -56,7 +46,7 @@ Public Class UnverifiedTests
     <Fact>
     Public Sub Job04_TheUnverifiedListPagesShowsSearchesAndSorts()
         Using outlook As New OutlookUnderTest(False, Seventeen())
-            Configure(outlook, PASSWORD)
+            outlook.Configure(PASSWORD)
             WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 15, "the first page")
             Assert.Equal("""Sender 17"" <s17@site17.test>", outlook.Rows("unverified_listviewMail")(0))
             Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")

@@ -116,6 +116,8 @@ Partial Public Class ucMyPanel
         proBar.MarqueeAnimationSpeed = 0
         proBar.Refresh()
         statusTxt = statusTransfers(3)
+        ' The tab's status box sits beside its progress bar.
+        proBar.Parent.Controls.OfType(Of TextBox)().First().Text = statusTxt
     End Sub
 
     Private Sub ResetProgressBar(ByRef proBar As ProgressBar, ByRef txtStatus As TextBox)

@@ -1,0 +1,49 @@
+Imports RenroVik.Tests.OutlookUnderTest
+
+''' <summary>Jobs 5, 6 and 12: authorizing and deleting unverified mail, and a service that can't be reached.</summary>
+Public Class ActionTests
+
+    ''' <summary>Starts, saves the account and waits for the Unverified list, its first message in the detail pane.</summary>
+    Private Shared Function Started(ByVal ParamArray messages() As String) As OutlookUnderTest
+        Dim outlook As New OutlookUnderTest(False, messages)
+        outlook.Configure(PASSWORD)
+        Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
+        WaitFor(Function() detail.Text.Contains("Subject: "), "the first message shown")
+        Return outlook
+    End Function
+
+    <Fact>
+    Public Sub Job05_AuthorizeRemovesTheSendersMailAndListsTheSenderAsAuthorized()
+        Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7), Mail("Bob <bob@builder.test>", "Quote", 8), Mail("Bob <bob@builder.test>", "Invoice", 9))
+            outlook.ClickRow("unverified_listviewMail", 0)
+            outlook.Click("unverified_btnAuthorize")
+            outlook.WaitForBox("Message has been authorized!")
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").SequenceEqual({"""Alice"" <alice@example.org>"}) AndAlso outlook.Find(Of RichTextBox)("rhTxtDetail").Text.Contains("Lunch"), "the list without Bob's mail")
+            outlook.ShowTab("tabSendersHdr")
+            WaitFor(Function() outlook.Rows("sender_listview").SequenceEqual({"bob@builder.test"}), "Bob on the Authorized list")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job06_DeleteFromTheContextMenuRemovesTheMessage()
+        Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7), Mail("Bob <bob@builder.test>", "Quote", 8))
+            outlook.ClickRow("unverified_listviewMail", 0)
+            Dim menu As ContextMenuStrip = Run(Function() outlook.Find(Of ListView)("unverified_listviewMail").ContextMenuStrip)
+            Post(Sub() menu.Items("DeleteToolStripMenuItem").PerformClick())
+            outlook.WaitForBox("Message has been deleted!")
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").SequenceEqual({"""Alice"" <alice@example.org>"}), "the list without the deleted message")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job12_AnUnreachableServiceSaysConnectionErrorAndStopsTheProgressBar()
+        Using outlook As New OutlookUnderTest(False)
+            outlook.Configure(PASSWORD)
+            outlook.WaitForBox("Connection Error!!")
+            Dim bar As ProgressBar = outlook.Find(Of ProgressBar)("unverified_ProgressBar")
+            Dim status As TextBox = outlook.Find(Of TextBox)("unverified_txtStatus")
+            WaitFor(Function() bar.MarqueeAnimationSpeed = 0 AndAlso status.Text = "Error!", "the progress bar stopped (status: " & Run(Function() status.Text) & ")")
+        End Using
+    End Sub
+
+End Class
