@@ -26,7 +26,7 @@ Public NotInheritable Class OutlookUnderTest
     Public Service As MailFilterService
 
     ''' <summary>Starts the UI thread once (not in a Shared Sub New: its lambdas would wait for the type's initialization).</summary>
-    Private Shared Sub StartUserInterface()
+    Public Shared Sub StartUserInterface()
         If _ui IsNot Nothing Then Return
         Dim ready As New ManualResetEventSlim()
         Dim ui As New Thread(Sub()
