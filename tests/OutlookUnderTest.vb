@@ -192,6 +192,13 @@ Public NotInheritable Class OutlookUnderTest
         Click("configure_btnSave")
     End Sub
 
+    ''' <summary>Sends the service a change of one of its lists, as the account's owner would elsewhere.</summary>
+    Public Sub Seed(ByVal command As String, ByVal field As String, ByVal value As String)
+        Dim request As String = "<" & command & "><apiKey>" & API_KEY & "</apiKey><salogin>" & LOGIN & "</salogin><sapass>" & PASSWORD &
+            "</sapass><" & field & ">" & value & "</" & field & "></" & command & ">"
+        Assert.StartsWith("<ok>", Service.Answer(command, "xml=" & Uri.EscapeDataString(request)))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Thread.Sleep(500)
         Dim hook As IMessageFilter = CType(GetType(ucMyPanel).GetField("m_objHook", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Panel), IMessageFilter)
