@@ -164,20 +164,13 @@ Public NotInheritable Class OutlookUnderTest
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
-    ''' <summary>Selects the outer tab with this name, and the inner one when given, as a click on their headers would.</summary>
-    Public Sub ShowTab(ByVal outer As String, Optional ByVal inner As String = Nothing)
-        Dim tabs As TabControl = Find(Of TabControl)("tbRenroVik")
-        Dim page As TabPage = Find(Of TabPage)(outer)
+    ''' <summary>Selects the tab with this name in the tab control with that name, as a click on its header would.</summary>
+    Public Sub ShowTab(ByVal page As String, Optional ByVal tabControl As String = "tbRenroVik")
+        Dim tabs As TabControl = Find(Of TabControl)(tabControl)
+        Dim target As TabPage = Find(Of TabPage)(page)
         Post(Sub()
                  tabs.Focus()
-                 tabs.SelectedTab = page
-             End Sub)
-        If inner Is Nothing Then Return
-        Dim innerTabs As TabControl = Find(Of TabControl)("TabControl2")
-        Dim innerPage As TabPage = Find(Of TabPage)(inner)
-        Post(Sub()
-                 innerTabs.Focus()
-                 innerTabs.SelectedTab = innerPage
+                 tabs.SelectedTab = target
              End Sub)
     End Sub
 

@@ -27,7 +27,10 @@ Public Class SenderTabsTests
             Dim pager As Panel = outlook.Find(Of Panel)(tab.Prefix & "_panelPage")
             Dim box As TextBox = outlook.Find(Of TextBox)(tab.Box)
             Dim shows = Sub(rows As String(), what As String) WaitFor(Function() outlook.Rows(list).Take(3).SequenceEqual(rows.Select(tab.Format)) AndAlso pager.Controls.Count > 0, what)
-            outlook.ShowTab("tabSendersHdr", tab.Page)
+            outlook.ShowTab("tabSendersHdr")
+            Dim sendersPager As Panel = outlook.Find(Of Panel)("sender_panelPage")
+            WaitFor(Function() sendersPager.Controls.Count > 0, "the senders listed")
+            outlook.ShowTab(tab.Page, "TabControl2")
             WaitFor(Function() outlook.Rows(list).Length = 20 AndAlso pager.Controls.Count > 0, "the first page of 20")
             outlook.ClickColumn(list, 0)
             shows({"a01", "a02", "a03"}, "sorted by the first column, ascending")
@@ -72,6 +75,24 @@ Public Class SenderTabsTests
             shows({"zz"}, "the entry authorized from the context menu")
             outlook.Click(tab.Prefix & "_btnBlock")
             outlook.WaitForBox(tab.Missing)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AConnectionErrorStopsTheProgressBarOfTheTabShown()
+        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
+            outlook.Configure(PASSWORD)
+            Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
+            WaitFor(Function() detail.Text.Contains("Lunch"), "the unverified mail shown")
+            outlook.ShowTab("tabSendersHdr")
+            Dim sendersPager As Panel = outlook.Find(Of Panel)("sender_panelPage")
+            WaitFor(Function() sendersPager.Controls.Count > 0, "the senders listed")
+            outlook.Service.Stop()
+            outlook.ShowTab("tabSubAddresses", "TabControl2")
+            outlook.WaitForBox("Connection Error!!")
+            Dim bar As ProgressBar = outlook.Find(Of ProgressBar)("sub_progressBar")
+            Dim status As TextBox = outlook.Find(Of TextBox)("sub_txtStatus")
+            WaitFor(Function() status.Text = "Error!" AndAlso bar.MarqueeAnimationSpeed = 0, "the sub-addresses' status")
         End Using
     End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class ucMyPanel
         requestUrl = RENROVIK_API & "addAuthorizedDomain"
 
         ' The DataSet is passed to the handler through Invoke rather than kept in a field.
-        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:addAuthorizedDomain")
+        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.domain_progressbar, "Domain:addAuthorizedDomain")
 
         Dim d As New delThreadSafeAddAuthorizedDomainCallback(AddressOf HandleAddAuthorizedDomainComplete)
         Me.Invoke(d, ds)
@@ -142,7 +142,7 @@ Partial Public Class ucMyPanel
 
         requestUrl = RENROVIK_API & "blockDomain"
 
-        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:blockDomain")
+        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.domain_progressbar, "Domain:blockDomain")
 
         Dim d As New delThreadSafeBlockDomainCallback(AddressOf HandleBlockDomainComplete)
         Me.Invoke(d, ds)
@@ -181,7 +181,7 @@ Partial Public Class ucMyPanel
 
         requestUrl = RENROVIK_API & "removeDomain"
 
-        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sender_progressbar, "Domain:removeDomain")
+        Dim ds As DataSet = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.domain_progressbar, "Domain:removeDomain")
 
         Dim d As New delThreadSafeRemoveDomainCallback(AddressOf HandleRemoveDomainComplete)
         Me.Invoke(d, ds)
@@ -395,7 +395,7 @@ Partial Public Class ucMyPanel
 
         requestUrl = RENROVIK_API & "getSubAddresses"
 
-        dataSubAddresses = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.mailing_progressBar, "SUB Address:getSubAddresses")
+        dataSubAddresses = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, Me.sub_progressBar, "SUB Address:getSubAddresses")
 
         Dim d As New delThreadSafeGetSubAddressesCallback(AddressOf handleGetSubAddressesData)
         Me.Invoke(d)
