@@ -3,15 +3,6 @@ Imports RenroVik.Tests.OutlookUnderTest
 ''' <summary>Jobs 5, 6 and 12: authorizing and deleting unverified mail, and a service that can't be reached.</summary>
 Public Class ActionTests
 
-    ''' <summary>Starts, saves the account and waits for the Unverified list, its first message in the detail pane.</summary>
-    Private Shared Function Started(ByVal ParamArray messages() As String) As OutlookUnderTest
-        Dim outlook As New OutlookUnderTest(False, messages)
-        outlook.Configure(PASSWORD)
-        Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
-        WaitFor(Function() detail.Text.Contains("Subject: "), "the first message shown")
-        Return outlook
-    End Function
-
     <Fact>
     Public Sub Job05_AuthorizeRemovesTheSendersMailAndListsTheSenderAsAuthorized()
         Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7), Mail("Bob <bob@builder.test>", "Quote", 8), Mail("Bob <bob@builder.test>", "Invoice", 9))

@@ -174,6 +174,22 @@ Public NotInheritable Class OutlookUnderTest
              End Sub)
     End Sub
 
+    ''' <summary>Starts, saves the account and waits for the Unverified list, its first message in the detail pane.</summary>
+    Public Shared Function Started(ByVal ParamArray messages() As String) As OutlookUnderTest
+        Dim outlook As New OutlookUnderTest(False, messages)
+        outlook.Configure(PASSWORD)
+        Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
+        WaitFor(Function() detail.Text.Contains("Subject: "), "the first message shown")
+        Return outlook
+    End Function
+
+    ''' <summary>Opens the Senders tab and waits for its senders, as a user would before going on to another inner tab.</summary>
+    Public Sub ShowSenders()
+        ShowTab("tabSendersHdr")
+        Dim sendersPager As Panel = Find(Of Panel)("sender_panelPage")
+        WaitFor(Function() sendersPager.Controls.Count > 0, "the senders listed")
+    End Sub
+
     ''' <summary>Ticks the API-key box, fills the account with this password and clicks Save.</summary>
     Public Sub Configure(ByVal password As String)
         Run(Sub()

@@ -14,22 +14,17 @@ Public Class SenderTabsTests
     End Class
 
     Private Shared Sub Exercise(ByVal tab As InnerTab)
-        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
+        Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7))
             For i As Integer = 1 To 22
                 outlook.Seed(tab.Authorize, tab.Noun, tab.Format("a" & i.ToString("00")))
             Next
             outlook.Seed(tab.Block, tab.Noun, tab.Format("zz"))
-            outlook.Configure(PASSWORD)
-            Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
-            WaitFor(Function() detail.Text.Contains("Lunch"), "the unverified mail shown")
 
             Dim list As String = tab.Prefix & "_listview"
             Dim pager As Panel = outlook.Find(Of Panel)(tab.Prefix & "_panelPage")
             Dim box As TextBox = outlook.Find(Of TextBox)(tab.Box)
             Dim shows = Sub(rows As String(), what As String) WaitFor(Function() outlook.Rows(list).Take(3).SequenceEqual(rows.Select(tab.Format)) AndAlso pager.Controls.Count > 0, what)
-            outlook.ShowTab("tabSendersHdr")
-            Dim sendersPager As Panel = outlook.Find(Of Panel)("sender_panelPage")
-            WaitFor(Function() sendersPager.Controls.Count > 0, "the senders listed")
+            outlook.ShowSenders()
             outlook.ShowTab(tab.Page, "TabControl2")
             WaitFor(Function() outlook.Rows(list).Length = 20 AndAlso pager.Controls.Count > 0, "the first page of 20")
             outlook.ClickColumn(list, 0)
@@ -80,13 +75,8 @@ Public Class SenderTabsTests
 
     <Fact>
     Public Sub AConnectionErrorStopsTheProgressBarOfTheTabShown()
-        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
-            outlook.Configure(PASSWORD)
-            Dim detail As RichTextBox = outlook.Find(Of RichTextBox)("rhTxtDetail")
-            WaitFor(Function() detail.Text.Contains("Lunch"), "the unverified mail shown")
-            outlook.ShowTab("tabSendersHdr")
-            Dim sendersPager As Panel = outlook.Find(Of Panel)("sender_panelPage")
-            WaitFor(Function() sendersPager.Controls.Count > 0, "the senders listed")
+        Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7))
+            outlook.ShowSenders()
             outlook.Service.Stop()
             outlook.ShowTab("tabSubAddresses", "TabControl2")
             outlook.WaitForBox("Connection Error!!")

@@ -57,10 +57,6 @@ Namespace MyControls
         Private Sub ApplyPadding()
             Dim inset As Integer = _borderWidth + _lineWidth
             Padding = New Padding(inset)
-            SelectAll()
-            SelectionIndent = inset
-            SelectionRightIndent = inset
-            [Select](0, 0)
             Invalidate()
         End Sub
 
