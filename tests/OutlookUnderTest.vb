@@ -155,6 +155,19 @@ Public NotInheritable Class OutlookUnderTest
              End Sub)
     End Sub
 
+    ''' <summary>The names of the panel's outer tabs that are enabled.</summary>
+    Public Function EnabledTabs() As String()
+        Dim tabs As TabControl = Find(Of TabControl)("tbRenroVik")
+        Return Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray())
+    End Function
+
+    ''' <summary>Clicks Next on the pager shown in the named panel.</summary>
+    Public Sub NextPage(ByVal pagerPanel As String)
+        Dim pager As Panel = Find(Of Panel)(pagerPanel)
+        Dim nextPage As Label = Run(Function() CType(pager.Controls(0).Controls.Find("btnNext", True)(0), Label))
+        Post(Sub() Raise(nextPage, "OnClick", EventArgs.Empty))
+    End Sub
+
     Public Sub ClickColumn(ByVal list As String, ByVal column As Integer)
         Dim view As ListView = Find(Of ListView)(list)
         Post(Sub() Raise(view, "OnColumnClick", New ColumnClickEventArgs(column)))

@@ -35,8 +35,7 @@ Public Class SenderTabsTests
             outlook.WaitForBox(tab.Words("blocked"))
             shows({"a02", "a03", "a04"}, "the selected entry blocked")
 
-            Dim nextPage As Label = Run(Function() CType(pager.Controls(0).Controls.Find("btnNext", True)(0), Label))
-            Post(Sub() Raise(nextPage, "OnClick", EventArgs.Empty))
+            outlook.NextPage(tab.Prefix & "_panelPage")
             WaitFor(Function() outlook.Rows(list).SequenceEqual({tab.Format("a22")}), "the second page")
 
             Run(Sub()

@@ -30,11 +30,10 @@ Public Class StartTests
         Using outlook As New OutlookUnderTest(False)
             Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
             OutlookUnderTest.WaitFor(Function() tabs.SelectedTab.Name = "tabConfig")
-            Assert.Equal({"tabConfig"}, OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray()))
+            Assert.Equal({"tabConfig"}, outlook.EnabledTabs())
         End Using
         Using outlook As New OutlookUnderTest(True, Mail("Alice <alice@example.org>", "Lunch", 7))
-            Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
-            Assert.True(OutlookUnderTest.Run(Function() tabs.TabPages.Cast(Of TabPage)().All(Function(p) p.Enabled)))
+            Assert.Equal({"tabUnverified", "tabSendersHdr", "tabConfig"}, outlook.EnabledTabs())
         End Using
     End Sub
 

@@ -9,11 +9,6 @@ Public Class UnverifiedTests
         Return Enumerable.Range(1, 17).Select(Function(d) Mail("Sender " & d & " <s" & d & "@site" & d & ".test>", "Subject " & d.ToString("00"), d, "<p>Body " & d & "</p>")).ToArray()
     End Function
 
-    Private Shared Function EnabledTabs(ByVal outlook As OutlookUnderTest) As String()
-        Dim tabs As TabControl = outlook.Find(Of TabControl)("tbRenroVik")
-        Return Run(Function() tabs.TabPages.Cast(Of TabPage)().Where(Function(p) p.Enabled).Select(Function(p) p.Name).ToArray())
-    End Function
-
     <Fact>
     Public Sub Job03_SaveStoresTheAccountChecksItAndOpensTheUnverifiedList()
         Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
@@ -22,7 +17,7 @@ Public Class UnverifiedTests
             WaitFor(Function() status.Text = "Success: Saved RenroVik configuration settings.", "the saved status")
             Assert.Equal({API_KEY, LOGIN, PASSWORD}, {Settings("APIKey"), Settings("Username"), Settings("Password")})
             WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 1, "the unverified list")
-            Assert.Equal(3, EnabledTabs(outlook).Length)
+            Assert.Equal(3, outlook.EnabledTabs().Length)
             Assert.Equal("tabUnverified", Run(Function() outlook.Find(Of TabControl)("tbRenroVik").SelectedTab.Name))
         End Using
     End Sub
@@ -32,7 +27,7 @@ Public Class UnverifiedTests
         Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
             outlook.Configure("wrong")
             outlook.WaitForBox("Error : Invalid API key, login or password.")
-            WaitFor(Function() EnabledTabs(outlook).SequenceEqual({"tabConfig"}), "the tabs locked")
+            WaitFor(Function() outlook.EnabledTabs().SequenceEqual({"tabConfig"}), "the tabs locked")
             Run(Sub() outlook.Find(Of TextBox)("txtPassword").Text = "")
             outlook.Click("configure_btnSave")
             outlook.WaitForBox("Please enter your RenroVik configuration settings and click Save.")
@@ -64,8 +59,7 @@ Public Class UnverifiedTests
 
             Dim pager As Control = outlook.Find(Of Panel)("unverified_panelPage")
             WaitFor(Function() pager.Controls.Count > 0, "the pager")
-            Dim nextPage As Label = Run(Function() CType(pager.Controls(0).Controls.Find("btnNext", True)(0), Label))
-            Post(Sub() Raise(nextPage, "OnClick", EventArgs.Empty))
+            outlook.NextPage("unverified_panelPage")
             WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 2 AndAlso detail.Text.Contains("Body 2"), "the second page")
 
             outlook.ClickColumn("unverified_listviewMail", 1)

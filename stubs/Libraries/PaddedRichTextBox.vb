@@ -1,5 +1,6 @@
-' Stand-in for the outside control library (MyControls), which is not served: a RichTextBox whose
-' text sits BorderWidth in from a frame line FixedSingleLineWidth wide in FixedSingleLineColor.
+' Stand-in for the outside control library (MyControls), which is not served: a RichTextBox framed by
+' a line FixedSingleLineWidth wide in FixedSingleLineColor, its Padding set BorderWidth in from the
+' line. Mono's RichTextBox does not inset its text by Padding, so there the text meets the frame.
 Namespace MyControls
 
     Public Class PaddedRichTextBox
