@@ -31,6 +31,7 @@ Public NotInheritable Class OutlookUnderTest
         Dim ready As New ManualResetEventSlim()
         Dim ui As New Thread(Sub()
                                  AddHandler Application.ThreadException, Sub(sender, e) _current.Boxes.Add("Exception: " & e.Exception.Message)
+                                 WindowsFormsSynchronizationContext.AutoInstall = False ' as the stand-in Outlook does
                                  _ui = New Control()
                                  _ui.CreateControl()
                                  ready.Set()
@@ -92,11 +93,13 @@ Public NotInheritable Class OutlookUnderTest
             Thread.Sleep(50)
             Try
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                    If box.GetType().Name <> "MessageBoxForm" OrElse Not box.Visible OrElse _closed.Contains(box) Then Continue For
-                    _closed.Add(box)
-                    SyncLock _current.Boxes
-                        _current.Boxes.Add(CStr(textField.GetValue(box)))
-                    End SyncLock
+                    If box.GetType().Name <> "MessageBoxForm" OrElse Not box.Visible Then Continue For
+                    If _closed.Add(box) Then
+                        SyncLock _current.Boxes
+                            _current.Boxes.Add(CStr(textField.GetValue(box)))
+                        End SyncLock
+                    End If
+                    ' Again each round while it shows: a Close that comes before its modal loop starts is lost.
                     box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
                 Next
             Catch ex As InvalidOperationException

@@ -46,12 +46,13 @@ Public Class StartTests
                                      user.Text = "user-1x"
                                      user.Focus()
                                  End Sub)
+            OutlookUnderTest.WaitFor(Function() user.Focused, "txtUsername focused")
             Assert.True(PressKey(Keys.Back))
             Assert.Equal("user-1", OutlookUnderTest.Run(Function() user.Text))
             For Each name As String In order
                 Assert.True(PressKey(Keys.Tab))
                 Dim target As Control = outlook.Find(Of Control)(name)
-                Assert.True(OutlookUnderTest.Run(Function() target.Focused), name & " focused")
+                OutlookUnderTest.WaitFor(Function() target.Focused, name & " focused")
             Next
         End Using
     End Sub

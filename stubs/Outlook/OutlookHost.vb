@@ -14,6 +14,9 @@ Public Module OutlookProgram
     <STAThread()> _
     Public Sub Main(ByVal args() As String)
         Dim addInPath As String = If(args.Length > 0, args(0), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RenroVik.dll"))
+        ' Mono's HttpWebRequest awaits without ConfigureAwait(False). Under the WinForms context the
+        ' continuation waits for the UI thread, which is blocked in GetResponse, until the 100 s timeout.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         Application.Run(New ExplorerWindow(addInPath))
     End Sub
 
@@ -44,7 +47,7 @@ Public Class ExplorerWindow
     Public Sub New(ByVal addInPath As String)
         Text = "Inbox - Outlook"
         Size = New Size(960, 640)
-        Font = New Font(FontFamily.GenericSansSerif, 7.0F)
+        Font = New Font(Font.FontFamily, 7.0F)
         Dim mailView As New rctrl_renwnd32()
         mailView.Dock = DockStyle.Fill
         Controls.Add(mailView)
