@@ -29,18 +29,26 @@ Public NotInheritable Class OutlookUnderTest
     Public Shared Sub StartUserInterface()
         If _ui IsNot Nothing Then Return
         Dim ready As New ManualResetEventSlim()
+        Dim failure As Exception = Nothing
         Dim ui As New Thread(Sub()
-                                 AddHandler Application.ThreadException, Sub(sender, e) _current.Boxes.Add("Exception: " & e.Exception.Message)
-                                 WindowsFormsSynchronizationContext.AutoInstall = False ' as the stand-in Outlook does
-                                 _ui = New Control()
-                                 _ui.CreateControl()
-                                 ready.Set()
-                                 Application.Run()
+                                 Try
+                                     AddHandler Application.ThreadException, Sub(sender, e) _current.Boxes.Add("Exception: " & e.Exception.Message)
+                                     WindowsFormsSynchronizationContext.AutoInstall = False ' as the stand-in Outlook does
+                                     Dim control As New Control()
+                                     control.CreateControl()
+                                     _ui = control
+                                 Catch ex As Exception
+                                     failure = ex
+                                 Finally
+                                     ready.Set()
+                                 End Try
+                                 If failure Is Nothing Then Application.Run()
                              End Sub)
         ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
         ready.Wait()
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The UI thread did not start.", failure)
         Dim closer As New Thread(AddressOf CloseMessageBoxes)
         closer.IsBackground = True
         closer.Start()
