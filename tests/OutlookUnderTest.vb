@@ -107,7 +107,7 @@ Public NotInheritable Class OutlookUnderTest
                             _current.Boxes.Add(CStr(textField.GetValue(box)))
                         End SyncLock
                     End If
-                    ' Again each round while it shows: a Close that comes before its modal loop starts is lost.
+                    ' Again each round while it still shows: now and then a Close is lost.
                     box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
                 Next
             Catch ex As InvalidOperationException

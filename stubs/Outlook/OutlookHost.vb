@@ -47,7 +47,7 @@ Public Class ExplorerWindow
     Public Sub New(ByVal addInPath As String)
         Text = "Inbox - Outlook"
         Size = New Size(960, 640)
-        Font = New Font(Font.FontFamily, 7.0F)
+        Font = New Font(FontFamily.GenericSansSerif, 7.0F)
         Dim mailView As New rctrl_renwnd32()
         mailView.Dock = DockStyle.Fill
         Controls.Add(mailView)
