@@ -42,7 +42,16 @@ Public NotInheritable Class OutlookUnderTest
                                  Finally
                                      ready.Set()
                                  End Try
-                                 If failure Is Nothing Then Application.Run()
+                                 Do While failure Is Nothing
+                                     Try
+                                         Application.Run()
+                                         Return
+                                     Catch ex As InvalidOperationException
+                                         ' Mono's loop walks its timers unlocked, and the panel's message box on a worker
+                                         ' thread now and then changes them; Outlook's own loop would go on, so this one does.
+                                         _current.Boxes.Add("Exception: " & ex.Message)
+                                     End Try
+                                 Loop
                              End Sub)
         ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)

@@ -42,11 +42,12 @@ Public Class StartTests
         Using outlook As New OutlookUnderTest(False)
             Dim user As TextBox = outlook.Find(Of TextBox)("txtUsername")
             Dim order As String() = {"txtPassword", "configure_btnSave", "configure_btnClear", "txtUsername"}
-            OutlookUnderTest.Run(Sub()
-                                     user.Text = "user-1x"
-                                     user.Focus()
-                                 End Sub)
-            OutlookUnderTest.WaitFor(Function() user.Focused, "txtUsername focused")
+            OutlookUnderTest.Run(Sub() user.Text = "user-1x")
+            ' Focused again until it holds, as a user clicks into the box again: under Xvfb the first Focus now and then does not hold.
+            OutlookUnderTest.WaitFor(Function()
+                                         If Not user.Focused Then user.Focus()
+                                         Return user.Focused
+                                     End Function, "txtUsername focused")
             Assert.True(PressKey(Keys.Back))
             Assert.Equal("user-1", OutlookUnderTest.Run(Function() user.Text))
             For Each name As String In order
