@@ -49,7 +49,7 @@ Public NotInheritable Class OutlookUnderTest
                                      Catch ex As InvalidOperationException
                                          ' Mono's loop walks its timers unlocked, and the panel's message box on a worker
                                          ' thread now and then changes them; Outlook's own loop would go on, so this one does.
-                                         _current.Boxes.Add("Exception: " & ex.Message)
+                                         Application.OnThreadException(ex)
                                      End Try
                                  Loop
                              End Sub)
