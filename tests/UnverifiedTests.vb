@@ -23,18 +23,23 @@ Public Class UnverifiedTests
     End Sub
 
     <Fact>
-    Public Sub Job03_AWrongAccountLocksTheTabsAnEmptyBoxIsRefusedAndClearEmptiesAll()
-        Using outlook As New OutlookUnderTest(False, Mail("Alice <alice@example.org>", "Lunch", 7))
-            outlook.Configure("wrong")
-            outlook.WaitForBox("Error : Invalid API key, login or password.")
-            WaitFor(Function() outlook.EnabledTabs().SequenceEqual({"tabConfig"}), "the tabs locked")
-            Run(Sub() outlook.Find(Of TextBox)("txtPassword").Text = "")
-            outlook.Click("configure_btnSave")
-            outlook.WaitForBox("Please enter your RenroVik configuration settings and click Save.")
+    Public Sub Job03_ClearLocksASavedAccountAnEmptyBoxIsRefusedAndAWrongAccountLocksTheTabs()
+        Using outlook As OutlookUnderTest = Started(Mail("Alice <alice@example.org>", "Lunch", 7))
+            outlook.ShowTab("tabConfig")
             Run(Sub() outlook.Find(Of CheckBox)("cb_enable_API").Checked = True)
             outlook.Click("configure_btnClear")
             WaitFor(Function() CStr(Settings("Username")) = "" AndAlso CStr(Settings("APIKey")) = "", "the settings cleared")
             Assert.Equal({"", "", ""}, Run(Function() {"txtAPIKey", "txtUsername", "txtPassword"}.Select(Function(n) outlook.Find(Of TextBox)(n).Text).ToArray()))
+            Assert.Equal({"tabConfig"}, outlook.EnabledTabs())
+            Assert.Equal("tabConfig", Run(Function() outlook.Find(Of TabControl)("tbRenroVik").SelectedTab.Name))
+            outlook.Click("configure_btnSave")
+            outlook.WaitForBox("Please enter your RenroVik configuration settings and click Save.")
+            outlook.Configure(PASSWORD)
+            WaitFor(Function() outlook.EnabledTabs().Length = 3, "the tabs unlocked again")
+            outlook.ShowTab("tabConfig")
+            outlook.Configure("wrong")
+            outlook.WaitForBox("Error : Invalid API key, login or password.")
+            WaitFor(Function() outlook.EnabledTabs().SequenceEqual({"tabConfig"}), "the tabs locked")
         End Using
     End Sub
 

@@ -569,6 +569,10 @@ Partial Public Class ucMyPanel
         My.Settings.Username = ""
         My.Settings.Password = ""
         My.Settings.Save()
+        ' The check below reads these fields, so they are read back from the cleared settings.
+        apiKey = My.Settings.APIKey.ToString()
+        username = My.Settings.Username.ToString()
+        password = My.Settings.Password.ToString()
         lblStatus.Visible = True
         lblStatus.Text = "Please enter your RenroVik configuration settings and click Save."
 
