@@ -17,7 +17,16 @@ Public Module OutlookProgram
         ' Mono's HttpWebRequest awaits without ConfigureAwait(False). Under the WinForms context the
         ' continuation waits for the UI thread, which is blocked in GetResponse, until the 100 s timeout.
         WindowsFormsSynchronizationContext.AutoInstall = False
-        Application.Run(New ExplorerWindow(addInPath))
+        Dim explorer As New ApplicationContext(New ExplorerWindow(addInPath))
+        Do
+            Try
+                Application.Run(explorer)
+                Return
+            Catch ex As InvalidOperationException
+                ' Mono's loop walks its timers unlocked, and the panel's message box on a worker thread
+                ' now and then changes them; Outlook's own loop goes on, so this one does.
+            End Try
+        Loop
     End Sub
 
 End Module
