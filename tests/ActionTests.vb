@@ -22,7 +22,18 @@ Public Class ActionTests
             Dim menu As ContextMenuStrip = Run(Function() outlook.Find(Of ListView)("unverified_listviewMail").ContextMenuStrip)
             Post(Sub() menu.Items("DeleteToolStripMenuItem").PerformClick())
             outlook.WaitForBox("Message has been deleted!")
-            WaitFor(Function() outlook.Rows("unverified_listviewMail").SequenceEqual({"""Alice"" <alice@example.org>"}), "the list without the deleted message")
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").SequenceEqual({"""Alice"" <alice@example.org>"}) AndAlso outlook.Find(Of RichTextBox)("rhTxtDetail").Text.Contains("Lunch"), "the list without the deleted message")
+            ' Alice's message deleted elsewhere: the service's error, and the next request goes through.
+            outlook.Seed("deleteUnverified", "messageidnr", "1001")
+            outlook.ClickRow("unverified_listviewMail", 0)
+            outlook.Click("unverified_btnDelete")
+            outlook.WaitForBox("Error : Unknown message: 1001")
+            outlook.Click("unverified_btnSearch")
+            WaitFor(Function() outlook.Rows("unverified_listviewMail").Length = 0, "the list emptied")
+            Dim list As ListView = outlook.Find(Of ListView)("unverified_listviewMail")
+            Run(Sub() list.Focus())
+            outlook.Click("unverified_btnAuthorize")
+            outlook.WaitForBox("Please select an e-mail first.")
         End Using
     End Sub
 

@@ -44,6 +44,9 @@ Public Class SenderTabsTests
                 End Sub)
             outlook.Click(tab.Prefix & "_btnSearch")
             WaitFor(Function() outlook.Rows(list).SequenceEqual({tab.Format("a07")}), "the search")
+            Run(Sub() box.Text = "R&D <a>")
+            outlook.Click(tab.Prefix & "_btnSearch")
+            WaitFor(Function() outlook.Rows(list).Length = 0, "a search with markup")
 
             Run(Sub() box.Text = tab.Placeholder)
             outlook.Click(tab.Prefix & "_btnAuthorize")

@@ -1,3 +1,6 @@
+Imports System.Net
+Imports System.Text
+Imports System.Threading
 Imports RenroVik.RenroVik
 Imports RenroVik.Tests.OutlookUnderTest
 
@@ -44,6 +47,35 @@ Public Class UnverifiedTests
     End Sub
 
     <Fact>
+    Public Sub Job03_AnErrorReplyAfterAnXmlDeclarationOrAReplyNotInXmlLocksTheTabs()
+        For Each reply As String In {"<?xml version=""1.0"" encoding=""utf-8""?><error>Invalid API key, login or password.</error>", "Service Unavailable"}
+            Using outlook As New OutlookUnderTest(False)
+                ' No service runs at the panel's address; this one gives every request the same reply.
+                Dim listener As New HttpListener()
+                listener.Prefixes.Add(CStr(Settings("RENROVIK_API")))
+                listener.Start()
+                Dim answering As New Thread(Sub()
+                                                Try
+                                                    Do
+                                                        Dim context As HttpListenerContext = listener.GetContext()
+                                                        Dim body As Byte() = Encoding.UTF8.GetBytes(reply)
+                                                        context.Response.OutputStream.Write(body, 0, body.Length)
+                                                        context.Response.Close()
+                                                    Loop
+                                                Catch ex As Exception
+                                                End Try
+                                            End Sub)
+                answering.IsBackground = True
+                answering.Start()
+                outlook.Configure(PASSWORD)
+                WaitFor(Function() outlook.Boxes.Any(Function(b) b.StartsWith("Error : ")), "the error shown (seen: " & String.Join(" | ", outlook.Boxes) & ")")
+                Assert.Equal({"tabConfig"}, outlook.EnabledTabs())
+                listener.Close()
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Job04_TheUnverifiedListPagesShowsSearchesAndSorts()
         Using outlook As New OutlookUnderTest(False, Seventeen())
             outlook.Configure(PASSWORD)
@@ -71,6 +103,14 @@ Public Class UnverifiedTests
             WaitFor(Function() outlook.Rows("unverified_listviewMail").FirstOrDefault() = """Sender 1"" <s1@site1.test>" AndAlso detail.Text.Contains("Body 1"), "sorted by subject, ascending")
             outlook.ClickColumn("unverified_listviewMail", 1)
             WaitFor(Function() outlook.Rows("unverified_listviewMail").FirstOrDefault() = """Sender 17"" <s17@site17.test>" AndAlso detail.Text.Contains("Body 17"), "sorted by subject, descending")
+            ' Two clicks within the timers' 100 ms: each loads once, and no timer goes on loading.
+            outlook.ClickColumn("unverified_listviewMail", 1)
+            outlook.ClickColumn("unverified_listviewMail", 1)
+            Thread.Sleep(1000)
+            Dim pagers As Integer = Run(Function() pager.Controls.Count)
+            Thread.Sleep(1000)
+            Assert.Equal(pagers, Run(Function() pager.Controls.Count))
+            Assert.Equal("""Sender 17"" <s17@site17.test>", outlook.Rows("unverified_listviewMail")(0))
 
             Run(Sub()
                     outlook.Find(Of ComboBox)("unverified_comboSearch").SelectedIndex = 2

@@ -277,8 +277,8 @@ Partial Public Class ucMyPanel
     ''' </summary>
     Private Sub OnUnverifiedTimedEventComplete _
         (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnUnverifiedTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedTimedEventComplete
         msgCountUnverified = 0
         listUnverified()
         unverified_panelPage.BeginInvoke(New InvokeDelegate(AddressOf InvokeUnverifiedMethod))
@@ -309,8 +309,8 @@ Partial Public Class ucMyPanel
     End Sub
     Private Sub OnUnverifiedRetrieveTimedEventComplete _
         (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnUnverifiedRetrieveTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedRetrieveTimedEventComplete
         ' Row 0 is the item selected in InvokeUnverifiedMethod.
         retrieve(dataUnverified.Tables("message").Rows(0).Item("messageidnr").ToString)
         errorStatus = False
@@ -369,8 +369,8 @@ Partial Public Class ucMyPanel
     End Sub
     Private Sub OnUnverifiedListviewMailTimedEventComplete _
         (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnUnverifiedListviewMailTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedListviewMailTimedEventComplete
         ' The focused list index is used directly as the row index in the "message" table.
         If Not dataUnverified.Tables("message") Is Nothing Then
             retrieve(dataUnverified.Tables("message").Rows(indexActiveListViewItem).Item("messageidnr").ToString)
@@ -384,6 +384,7 @@ Partial Public Class ucMyPanel
     End Sub
 
     Private Sub unverified_btnAuthorize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles unverified_btnAuthorize.Click
+        If unverified_listviewMail.FocusedItem Is Nothing Then MsgBox("Please select an e-mail first.") : Exit Sub
         RemovePageControl()
         indexActiveListViewItem = unverified_listviewMail.FocusedItem.Index
         transferStart(unverified_ProgressBar, unverified_txtStatus)
@@ -396,18 +397,20 @@ Partial Public Class ucMyPanel
     End Sub
     Private Sub OnUnverifiedBtnAuthorizeTimedEventComplete _
         (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnUnverifiedBtnAuthorizeTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedBtnAuthorizeTimedEventComplete
         ' NullReferenceException covers the case where no message table has been loaded yet.
         Try
             authMessageidnr(dataUnverified.Tables("message").Rows(indexActiveListViewItem).Item("messageidnr").ToString)
         Catch ex As NullReferenceException
+            transferComplete(unverified_ProgressBar, unverified_txtStatus)
             MsgBox("Please select an e-mail first.")
         End Try
     End Sub
 
     Private Sub unverified_btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles unverified_btnDelete.Click
+        If unverified_listviewMail.FocusedItem Is Nothing Then MsgBox("Please select an e-mail first.") : Exit Sub
         RemovePageControl()
         indexActiveListViewItem = unverified_listviewMail.FocusedItem.Index
         transferStart(unverified_ProgressBar, unverified_txtStatus)
@@ -420,11 +423,12 @@ Partial Public Class ucMyPanel
     End Sub
     Private Sub OnUnverifiedBtnDeleteTimedEventComplete _
         (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnUnverifiedBtnDeleteTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedBtnDeleteTimedEventComplete
         Try
             deleteUnverified(dataUnverified.Tables("message").Rows(indexActiveListViewItem).Item("messageidnr").ToString)
         Catch ex As NullReferenceException
+            transferComplete(unverified_ProgressBar, unverified_txtStatus)
             MsgBox("Please select an e-mail first.")
         End Try
     End Sub
@@ -457,6 +461,7 @@ Partial Public Class ucMyPanel
 
     Private Sub AuthorizeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles AuthorizeToolStripMenuItem.Click
+        If unverified_listviewMail.FocusedItem Is Nothing Then MsgBox("Please select an e-mail first.") : Exit Sub
         RemovePageControl()
         indexActiveListViewItem = unverified_listviewMail.FocusedItem.Index
         transferStart(unverified_ProgressBar, unverified_txtStatus)
@@ -470,6 +475,7 @@ Partial Public Class ucMyPanel
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles DeleteToolStripMenuItem.Click
+        If unverified_listviewMail.FocusedItem Is Nothing Then MsgBox("Please select an e-mail first.") : Exit Sub
         RemovePageControl()
         indexActiveListViewItem = unverified_listviewMail.FocusedItem.Index
         transferStart(unverified_ProgressBar, unverified_txtStatus)
@@ -633,8 +639,8 @@ Partial Public Class ucMyPanel
 
     Private Sub OnSendersTimedEventComplete _
     (ByVal source As Object, ByVal e As ElapsedEventArgs)
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnSendersTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnSendersTimedEventComplete
 
         ' This is called from the timer thread, so transferStart marshals the progress bar update
         ' through Invoke.

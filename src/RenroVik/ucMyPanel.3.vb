@@ -95,7 +95,7 @@ Partial Public Class ucMyPanel
 
             Dim iparts As Integer
             '=== Get entities except for Header
-            For iparts = 0 To m_apartlist.Count()
+            For iparts = 0 To m_apartlist.Count() - 1
                 m_parts = m_apartlist(iparts)
 
                 '// Re-create the Rich Text in the Detail text area

@@ -25,8 +25,8 @@ Partial Public Class ucMyPanel
     '-----------------------------------------------------------------------------
     Private Function RetriveDataFromServer(ByVal xml As String, ByVal requestUrl As String, ByRef statusTxt As String, ByRef progressBar As ProgressBar, Optional ByVal tabName As String = "") As DataSet
 
-        ' Returns Nothing when the request fails. Otherwise it returns a DataSet that is either
-        ' the parsed reply or a single "message" table.
+        ' Returns Nothing when the service can't be reached. Otherwise it returns a DataSet that
+        ' is either the parsed reply or a single "message" table.
         Dim objHttpWebResponse As HttpWebResponse = Nothing
 
         Dim byteArray As Byte()
@@ -38,6 +38,7 @@ Partial Public Class ucMyPanel
         Dim xmlResult As DataSet = New DataSet()
         Dim strPostData As String
 
+        errorStatus = False
         Try
             Dim separatorIndex As Integer = xml.IndexOf("="c)
             ' Only the text after the first "=" is percent-encoded, so "xml" stays the form field
@@ -69,31 +70,31 @@ Partial Public Class ucMyPanel
             doc.Load(objHttpWebResponse.GetResponseStream())
             Dim root As XmlNode = doc.DocumentElement
             reader = New StreamReader(objHttpWebResponse.GetResponseStream())
-            ' The name of the document's first node decides the outcome. "error" marks a failure
+            ' The name of the document's root element decides the outcome. "error" marks a failure
             ' and "ok" is loaded as data. Anything else is passed through as a one-row message
             ' without setting errorStatus.
-            If root.ParentNode.FirstChild.Name = "error" Then
+            If root.Name = "error" Then
 
                 ' This builds the same shape DataSet.ReadXml infers for an element holding text: a
                 ' "message" table with a "message_Text" column. Readers of message_Text, such as
                 ' handleRetrieveData, therefore see one layout for errors and replies.
                 xmlResult.Tables.Add("message")
                 xmlResult.Tables("message").Columns.Add("message_Text")
-                xmlResult.Tables("message").Rows.Add("Error : " + root.ParentNode.FirstChild.InnerText)
+                xmlResult.Tables("message").Rows.Add("Error : " + root.InnerText)
 
-                ' errorStatus is an instance flag that every handle method checks. Only
-                ' VerifyUserExists sets it back to False.
+                ' errorStatus is an instance flag that every handle method checks. Each request
+                ' sets it back to False when it starts.
                 errorStatus = True
 
                 Return xmlResult
-            ElseIf root.ParentNode.FirstChild.Name = "ok" Then
+            ElseIf root.Name = "ok" Then
 
                 xmlResult.ReadXml(New XmlNodeReader(root))
             Else
                 xmlResult.Tables.Add("message")
                 xmlResult.Tables("message").Columns.Add("message_Text")
 
-                xmlResult.Tables("message").Rows.Add(root.ParentNode.FirstChild.InnerText)
+                xmlResult.Tables("message").Rows.Add(root.InnerText)
             End If
 
             Return xmlResult
@@ -107,8 +108,13 @@ Partial Public Class ucMyPanel
 
         Catch e As Exception
 
-            ' Any other failure returns Nothing and leaves errorStatus as it was.
-            Exit Function
+            ' Any other failure, such as a reply that is not XML, is reported as an error reply.
+            xmlResult = New DataSet()
+            xmlResult.Tables.Add("message")
+            xmlResult.Tables("message").Columns.Add("message_Text")
+            xmlResult.Tables("message").Rows.Add("Error : " + e.Message)
+            errorStatus = True
+            Return xmlResult
 
         Finally
             ' This runs on every path, including the early Return, so the response and its
@@ -264,8 +270,8 @@ Partial Public Class ucMyPanel
     Private Sub OnCallVerifyUserExistsTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
         '' Method to call the VerifyUserExists function
 
-        aTimer.Stop()
-        RemoveHandler aTimer.Elapsed, AddressOf OnCallVerifyUserExistsTimedEventComplete
+        CType(source, System.Timers.Timer).Stop()
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnCallVerifyUserExistsTimedEventComplete
         '' Call the VerifyUserExists subroutine after the time has elapsed without blocking the thread it is running on
         VerifyUserExists()
 

@@ -24,18 +24,18 @@ Partial Public Class ucMyPanel
     ' Domains
     Private Sub getDomains()
 
-        ' Every value is inserted into the XML text as it stands. The page size is fixed at 20 and
+        ' Every value is escaped into the XML text. The page size is fixed at 20 and
         ' the sort field at "domain", while offsetDomains, the status, match and order vary.
         postText = "xml=<getDomains>" _
-                    & "<apiKey>" & apiKey & "</apiKey>" _
-                    & "<salogin>" & username & "</salogin>" _
-                    & "<sapass>" & password & "</sapass>" _
+                    & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                    & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                    & "<sapass>" & XmlEscape(password) & "</sapass>" _
                     & "<offset>" & offsetDomains.ToString & "</offset>" _
                     & "<limit>" & (20).ToString & "</limit>" _
-                    & "<status>" & statusTextDomains & "</status>" _
-                    & "<match>" & domains_searchText & "</match>" _
+                    & "<status>" & XmlEscape(statusTextDomains) & "</status>" _
+                    & "<match>" & XmlEscape(domains_searchText) & "</match>" _
                     & "<sortfield>" & "domain" & "</sortfield>" _
-                    & "<order>" & domains_sortOrder & "</order>" _
+                    & "<order>" & XmlEscape(domains_sortOrder) & "</order>" _
                     & "</getDomains>"
 
         requestUrl = RENROVIK_API & "getDomains"
@@ -88,10 +88,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.domain_progressbar, Me.domain_txtstatus)
 
         postText = "xml=<addAuthorizedDomain>" _
-        & "<apiKey>" & apiKey & "</apiKey>" _
-        & "<salogin>" & username & "</salogin>" _
-        & "<sapass>" & password & "</sapass>" _
-        & "<domain>" & domains_searchText & "</domain>" _
+        & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+        & "<salogin>" & XmlEscape(username) & "</salogin>" _
+        & "<sapass>" & XmlEscape(password) & "</sapass>" _
+        & "<domain>" & XmlEscape(domains_searchText) & "</domain>" _
         & "</addAuthorizedDomain>"
 
         requestUrl = RENROVIK_API & "addAuthorizedDomain"
@@ -134,10 +134,10 @@ Partial Public Class ucMyPanel
 
         transferStart(Me.domain_progressbar, Me.domain_txtstatus)
         postText = "xml=<blockDomain>" _
-                & "<apiKey>" & apiKey & "</apiKey>" _
-                & "<salogin>" & username & "</salogin>" _
-                & "<sapass>" & password & "</sapass>" _
-                & "<domain>" & domains_searchText & "</domain>" _
+                & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                & "<sapass>" & XmlEscape(password) & "</sapass>" _
+                & "<domain>" & XmlEscape(domains_searchText) & "</domain>" _
                 & "</blockDomain>"
 
         requestUrl = RENROVIK_API & "blockDomain"
@@ -173,10 +173,10 @@ Partial Public Class ucMyPanel
 
         transferStart(Me.domain_progressbar, Me.domain_txtstatus)
         postText = "xml=<removeDomain>" _
-             & "<apiKey>" & apiKey & "</apiKey>" _
-             & "<salogin>" & username & "</salogin>" _
-             & "<sapass>" & password & "</sapass>" _
-             & "<domain>" & domains_searchText & "</domain>" _
+             & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+             & "<salogin>" & XmlEscape(username) & "</salogin>" _
+             & "<sapass>" & XmlEscape(password) & "</sapass>" _
+             & "<domain>" & XmlEscape(domains_searchText) & "</domain>" _
              & "</removeDomain>"
 
         requestUrl = RENROVIK_API & "removeDomain"
@@ -213,15 +213,15 @@ Partial Public Class ucMyPanel
         ' Unlike domains and sub-addresses, the sort field for mailing lists comes from
         ' MailingLists_sortField.
         postText = "xml=<getMailingLists>" _
-                    & "<apiKey>" & apiKey & "</apiKey>" _
-                    & "<salogin>" & username & "</salogin>" _
-                    & "<sapass>" & password & "</sapass>" _
+                    & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                    & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                    & "<sapass>" & XmlEscape(password) & "</sapass>" _
                     & "<offset>" & offsetMailingLists.ToString & "</offset>" _
                     & "<limit>" & (20).ToString & "</limit>" _
-                    & "<status>" & statusTextMailingLists & "</status>" _
-                    & "<match>" & MailingLists_searchText & "</match>" _
-                    & "<sortfield>" & MailingLists_sortField & "</sortfield>" _
-                    & "<order>" & MailingLists_sortOrder & "</order>" _
+                    & "<status>" & XmlEscape(statusTextMailingLists) & "</status>" _
+                    & "<match>" & XmlEscape(MailingLists_searchText) & "</match>" _
+                    & "<sortfield>" & XmlEscape(MailingLists_sortField) & "</sortfield>" _
+                    & "<order>" & XmlEscape(MailingLists_sortOrder) & "</order>" _
                     & "</getMailingLists>"
 
         requestUrl = RENROVIK_API & "getMailingLists"
@@ -261,10 +261,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.mailing_progressBar, Me.mailing_txtStatus)
 
         postText = "xml=<addAuthorizedMailingList>" _
-        & "<apiKey>" & apiKey & "</apiKey>" _
-        & "<salogin>" & username & "</salogin>" _
-        & "<sapass>" & password & "</sapass>" _
-        & "<mailingList>" & MailingLists_searchText & "</mailingList>" _
+        & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+        & "<salogin>" & XmlEscape(username) & "</salogin>" _
+        & "<sapass>" & XmlEscape(password) & "</sapass>" _
+        & "<mailingList>" & XmlEscape(MailingLists_searchText) & "</mailingList>" _
         & "<friendlyName>" & "test" & "</friendlyName>" _
         & "</addAuthorizedMailingList>"
 
@@ -304,10 +304,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.mailing_progressBar, Me.mailing_txtStatus)
 
         postText = "xml=<blockMailingList>" _
-                & "<apiKey>" & apiKey & "</apiKey>" _
-                & "<salogin>" & username & "</salogin>" _
-                & "<sapass>" & password & "</sapass>" _
-                & "<mailingList>" & MailingLists_searchText & "</mailingList>" _
+                & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                & "<sapass>" & XmlEscape(password) & "</sapass>" _
+                & "<mailingList>" & XmlEscape(MailingLists_searchText) & "</mailingList>" _
                 & "</blockMailingList>"
 
         requestUrl = RENROVIK_API & "blockMailingList"
@@ -344,10 +344,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.mailing_progressBar, Me.mailing_txtStatus)
 
         postText = "xml=<removeMailingList>" _
-                   & "<apiKey>" & apiKey & "</apiKey>" _
-                   & "<salogin>" & username & "</salogin>" _
-                   & "<sapass>" & password & "</sapass>" _
-                   & "<mailingList>" & MailingLists_searchText & "</mailingList>" _
+                   & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                   & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                   & "<sapass>" & XmlEscape(password) & "</sapass>" _
+                   & "<mailingList>" & XmlEscape(MailingLists_searchText) & "</mailingList>" _
                    & "</removeMailingList>"
 
         requestUrl = RENROVIK_API & "removeMailingList"
@@ -382,15 +382,15 @@ Partial Public Class ucMyPanel
 
         ' The sort field is fixed at "name" and the page size at 20.
         postText = "xml=<getSubAddresses>" _
-                & "<apiKey>" & apiKey & "</apiKey>" _
-                & "<salogin>" & username & "</salogin>" _
-                & "<sapass>" & password & "</sapass>" _
+                & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                & "<sapass>" & XmlEscape(password) & "</sapass>" _
                 & "<offset>" & offsetSubAddresses.ToString & "</offset>" _
                 & "<limit>" & (20).ToString & "</limit>" _
-                & "<status>" & statusTextSubAddresses & "</status>" _
-                & "<match>" & SubAddresses_searchText & "</match>" _
+                & "<status>" & XmlEscape(statusTextSubAddresses) & "</status>" _
+                & "<match>" & XmlEscape(SubAddresses_searchText) & "</match>" _
                 & "<sortfield>" & "name" & "</sortfield>" _
-                & "<order>" & SubAddresses_sortOrder & "</order>" _
+                & "<order>" & XmlEscape(SubAddresses_sortOrder) & "</order>" _
                 & "</getSubAddresses>"
 
         requestUrl = RENROVIK_API & "getSubAddresses"
@@ -404,6 +404,7 @@ Partial Public Class ucMyPanel
     Private Sub handleGetSubAddressesData()
 
         If errorStatus Then
+            transferError(Me.sub_progressBar, sStatusTextCurrent)
             errorShow(dataSubAddresses)
             Exit Sub
         End If
@@ -430,10 +431,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.sub_progressBar, Me.sub_txtStatus)
 
         postText = "xml=<addSubAddress>" _
-        & "<apiKey>" & apiKey & "</apiKey>" _
-        & "<salogin>" & username & "</salogin>" _
-        & "<sapass>" & password & "</sapass>" _
-        & "<subAddress>" & SubAddresses_searchText & "</subAddress>" _
+        & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+        & "<salogin>" & XmlEscape(username) & "</salogin>" _
+        & "<sapass>" & XmlEscape(password) & "</sapass>" _
+        & "<subAddress>" & XmlEscape(SubAddresses_searchText) & "</subAddress>" _
         & "</addSubAddress>"
 
         requestUrl = RENROVIK_API & "addSubAddress"
@@ -447,6 +448,7 @@ Partial Public Class ucMyPanel
     Private Sub HandleAddSubAddressComplete(ByRef tmpDS As DataSet)
 
         If errorStatus Then
+            transferError(Me.sub_progressBar, sStatusTextCurrent)
             errorShow(tmpDS)
             Exit Sub
         End If
@@ -476,10 +478,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.sub_progressBar, Me.sub_txtStatus)
 
         postText = "xml=<blockSubAddress>" _
-                & "<apiKey>" & apiKey & "</apiKey>" _
-                & "<salogin>" & username & "</salogin>" _
-                & "<sapass>" & password & "</sapass>" _
-                & "<subAddress>" & SubAddresses_searchText & "</subAddress>" _
+                & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+                & "<salogin>" & XmlEscape(username) & "</salogin>" _
+                & "<sapass>" & XmlEscape(password) & "</sapass>" _
+                & "<subAddress>" & XmlEscape(SubAddresses_searchText) & "</subAddress>" _
                 & "</blockSubAddress>"
 
 
@@ -494,6 +496,7 @@ Partial Public Class ucMyPanel
     Private Sub HandleBlockSubAddressComplete(ByRef tmpDS As DataSet)
 
         If errorStatus Then
+            transferError(Me.sub_progressBar, sStatusTextCurrent)
             errorShow(tmpDS)
             Exit Sub
         End If
@@ -518,10 +521,10 @@ Partial Public Class ucMyPanel
         transferStart(Me.sub_progressBar, Me.sub_txtStatus)
         transferStart(Me.sub_progressBar, Me.sub_txtStatus)
         postText = "xml=<removeSubAddress>" _
-        & "<apiKey>" & apiKey & "</apiKey>" _
-        & "<salogin>" & username & "</salogin>" _
-        & "<sapass>" & password & "</sapass>" _
-        & "<subAddress>" & SubAddresses_searchText & "</subAddress>" _
+        & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
+        & "<salogin>" & XmlEscape(username) & "</salogin>" _
+        & "<sapass>" & XmlEscape(password) & "</sapass>" _
+        & "<subAddress>" & XmlEscape(SubAddresses_searchText) & "</subAddress>" _
         & "</removeSubAddress>"
 
         requestUrl = RENROVIK_API & "removeSubAddress"
@@ -535,6 +538,7 @@ Partial Public Class ucMyPanel
     Private Sub HandleRemoveSubAddressComplete(ByRef tmpDS As DataSet)
 
         If errorStatus Then
+            transferError(Me.sub_progressBar, sStatusTextCurrent)
             errorShow(tmpDS)
             Exit Sub
         End If

@@ -65,11 +65,11 @@ Partial Public Class ucMyPanel
 
         ' System.Timers.Timer raises Elapsed on a thread-pool thread and repeats by default, so
         ' stopping it first keeps this one-shot action from running again every 100 ms.
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
         ' Detaching this callback before the work keeps a later reuse of the same timer from
         ' running this action as well.
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnSendersBtnAuthoriseTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnSendersBtnAuthoriseTimedEventComplete
 
         Try
             authEmail()
@@ -82,9 +82,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnSendersBtnBlockTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnSendersBtnBlockTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnSendersBtnBlockTimedEventComplete
 
         Try
             blockSender()
@@ -189,9 +189,9 @@ Partial Public Class ucMyPanel
     ''' </summary>
     Private Sub OnSendersBtnDeleteEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnSendersBtnDeleteEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnSendersBtnDeleteEventComplete
 
         Try
             removeSender()
@@ -330,9 +330,9 @@ Partial Public Class ucMyPanel
 
     End Sub
     Private Sub OnDomainsTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnDomainsTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnDomainsTimedEventComplete
 
         transferStart(domain_progressbar, domain_txtstatus)
 
@@ -527,9 +527,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnDomainsBtnDeleteDomainTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnDomainsBtnDeleteDomainTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnDomainsBtnDeleteDomainTimedEventComplete
 
         Try
             removeDomain()
@@ -578,9 +578,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnDomainsBtnBlockTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnDomainsBtnBlockTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnDomainsBtnBlockTimedEventComplete
 
         Try
             blockDomain()
@@ -594,9 +594,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnDomainsBtnAuthorizedTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnDomainsBtnAuthorizedTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnDomainsBtnAuthorizedTimedEventComplete
 
         Try
             addAuthorizedDomain()
@@ -703,9 +703,9 @@ Partial Public Class ucMyPanel
     ''' thread.
     ''' </summary>
     Private Sub OnMailingListsTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnMailingListsTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnMailingListsTimedEventComplete
 
         transferStart(mailing_progressBar, mailing_txtStatus)
 
@@ -862,9 +862,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnMailingListsBtnAuthorizedTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnMailingListsBtnAuthorizedTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnMailingListsBtnAuthorizedTimedEventComplete
 
         Try
             addAuthMailingList()
@@ -875,9 +875,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnMailingListsBtnBlockTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnMailingListsBtnBlockTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnMailingListsBtnBlockTimedEventComplete
 
         Try
             blockMailingList()
@@ -913,9 +913,9 @@ Partial Public Class ucMyPanel
 
     Private Sub OnMailingListsBtnDeleteTimedEventComplete(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
-        aTimer.Stop()
+        CType(source, System.Timers.Timer).Stop()
 
-        RemoveHandler aTimer.Elapsed, AddressOf Me.OnMailingListsBtnDeleteTimedEventComplete
+        RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf Me.OnMailingListsBtnDeleteTimedEventComplete
 
         Try
             removeMailingList()

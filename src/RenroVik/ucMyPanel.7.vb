@@ -79,8 +79,8 @@ Namespace RenroVik
         Private Sub OnSubAddressesTimedEventComplete(ByVal source As System.Object, ByVal e As ElapsedEventArgs)
             ' Stopping and unhooking makes this a one-shot call. AutoReset is true by default, so
             ' without this the load would repeat every 100 ms.
-            aTimer.Stop()
-            RemoveHandler aTimer.Elapsed, AddressOf OnSubAddressesTimedEventComplete
+            CType(source, System.Timers.Timer).Stop()
+            RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnSubAddressesTimedEventComplete
 
             Call transferStart(sub_progressBar, sub_txtStatus)
 
@@ -232,8 +232,8 @@ Namespace RenroVik
         End Sub
 
         Private Sub OnSubAddressesBtnAuthorizeTimedEventComplete(ByVal source As System.Object, ByVal e As ElapsedEventArgs)
-            aTimer.Stop()
-            RemoveHandler aTimer.Elapsed, AddressOf OnSubAddressesBtnAuthorizeTimedEventComplete
+            CType(source, System.Timers.Timer).Stop()
+            RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnSubAddressesBtnAuthorizeTimedEventComplete
 
             ' A System.Timers.Timer in .NET Framework swallows exceptions from Elapsed handlers.
             ' Only a NullReferenceException gets a message here, and it is shown from the pool
@@ -247,8 +247,8 @@ Namespace RenroVik
         End Sub
 
         Private Sub OnSubAddressesBtnBlockTimedEventComplete(ByVal source As System.Object, ByVal e As ElapsedEventArgs)
-            aTimer.Stop()
-            RemoveHandler aTimer.Elapsed, AddressOf OnSubAddressesBtnBlockTimedEventComplete
+            CType(source, System.Timers.Timer).Stop()
+            RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnSubAddressesBtnBlockTimedEventComplete
 
             Try
                 blockSubAddress()
@@ -318,8 +318,8 @@ Namespace RenroVik
         End Sub
 
         Private Sub OnSubAddressesBtnDeleteTimedEventComplete(ByVal source As System.Object, ByVal e As ElapsedEventArgs)
-            aTimer.Stop()
-            RemoveHandler aTimer.Elapsed, AddressOf OnSubAddressesBtnDeleteTimedEventComplete
+            CType(source, System.Timers.Timer).Stop()
+            RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnSubAddressesBtnDeleteTimedEventComplete
 
             Try
                 removeSubAddress()
