@@ -313,7 +313,6 @@ Partial Public Class ucMyPanel
         RemoveHandler CType(source, System.Timers.Timer).Elapsed, AddressOf OnUnverifiedRetrieveTimedEventComplete
         ' Row 0 is the item selected in InvokeUnverifiedMethod.
         retrieve(dataUnverified.Tables("message").Rows(0).Item("messageidnr").ToString)
-        errorStatus = False
     End Sub
 
     Private Sub tabUnverified_Leave(ByVal sender As Object, ByVal e As System.EventArgs) _

@@ -280,7 +280,6 @@ Partial Public Class ucMyPanel
     Private Sub VerifyUserExists()
         '' Method to set up the API function call the check the username password and apikey entered are valid
 
-        errorStatus = False
         postText = "xml=<verifyUserExists><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass></verifyUserExists>"
 
         requestUrl = RENROVIK_API & "verifyUserExists"
