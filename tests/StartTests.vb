@@ -43,27 +43,34 @@ Public Class StartTests
             Dim user As TextBox = outlook.Find(Of TextBox)("txtUsername")
             Dim order As String() = {"txtPassword", "configure_btnSave", "configure_btnClear", "txtUsername"}
             OutlookUnderTest.Run(Sub() user.Text = "user-1x")
-            ' Focused again until it holds, as a user clicks into the box again: under Xvfb the first Focus now and then does not hold.
-            OutlookUnderTest.WaitFor(Function()
-                                         If Not user.Focused Then user.Focus()
-                                         Return user.Focused
-                                     End Function, "txtUsername focused")
-            Assert.True(PressKey(Keys.Back))
-            Assert.Equal("user-1", OutlookUnderTest.Run(Function() user.Text))
+            Assert.True(PressKey(user, Keys.Back, Function(kept) kept AndAlso user.Text = "user-1"), "Backspace removes the last character")
+            Dim current As Control = user
             For Each name As String In order
-                Assert.True(PressKey(Keys.Tab))
                 Dim target As Control = outlook.Find(Of Control)(name)
-                OutlookUnderTest.WaitFor(Function() target.Focused, name & " focused")
+                Assert.True(PressKey(current, Keys.Tab, Function(kept) kept AndAlso target.Focused), "Tab moves from " & current.Name & " to " & name)
+                current = target
             Next
         End Using
     End Sub
 
-    ''' <summary>A key press as the message loop hands it on, through the thread's message filters; True when one kept it.</summary>
-    Private Shared Function PressKey(ByVal key As Keys) As Boolean
-        Return OutlookUnderTest.Run(Function()
-                                        Dim press As Message = Message.Create(IntPtr.Zero, &H100, New IntPtr(key), IntPtr.Zero)
-                                        Return Application.FilterMessage(press)
-                                    End Function)
+    ''' <summary>
+    ''' Focuses the control until the focus holds, as a user clicks into it again, then presses the key
+    ''' as the message loop hands it on, through the thread's message filters, and reads the result,
+    ''' given whether a filter kept the key. Under Xvfb the X server's focus events now and then take
+    ''' the focus away between two calls on the UI thread, so the check, the press and the reading
+    ''' share one call.
+    ''' </summary>
+    Private Shared Function PressKey(ByVal focused As Control, ByVal key As Keys, ByVal result As Func(Of Boolean, Boolean)) As Boolean
+        Dim outcome As Boolean
+        OutlookUnderTest.WaitFor(Function()
+                                     If Not focused.Focused Then
+                                         focused.Focus()
+                                         Return False
+                                     End If
+                                     outcome = result(Application.FilterMessage(Message.Create(IntPtr.Zero, &H100, New IntPtr(key), IntPtr.Zero)))
+                                     Return True
+                                 End Function, focused.Name & " focused")
+        Return outcome
     End Function
 
 End Class
