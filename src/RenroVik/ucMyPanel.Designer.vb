@@ -211,7 +211,7 @@ Partial Class ucMyPanel
         Me.sender_listview.Location = New System.Drawing.Point(3, 149)
         Me.sender_listview.Name = "sender_listview"
         Me.sender_listview.Size = New System.Drawing.Size(249, 266)
-        Me.sender_listview.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.sender_listview.TabIndex = 15
         Me.sender_listview.UseCompatibleStateImageBehavior = False
         Me.sender_listview.View = System.Windows.Forms.View.Details
         '
@@ -285,7 +285,7 @@ Partial Class ucMyPanel
         Me.sender_panelPage.Location = New System.Drawing.Point(0, 126)
         Me.sender_panelPage.Name = "sender_panelPage"
         Me.sender_panelPage.Size = New System.Drawing.Size(249, 20)
-        Me.sender_panelPage.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.sender_panelPage.TabIndex = 15
         '
         'sender_btnBlock
         '
@@ -414,7 +414,7 @@ Partial Class ucMyPanel
         Me.ListView1.Location = New System.Drawing.Point(3, 149)
         Me.ListView1.Name = "ListView1"
         Me.ListView1.Size = New System.Drawing.Size(195, 272)
-        Me.ListView1.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.ListView1.TabIndex = 15
         Me.ListView1.UseCompatibleStateImageBehavior = False
         Me.ListView1.View = System.Windows.Forms.View.Details
         '
@@ -484,8 +484,8 @@ Partial Class ucMyPanel
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Panel2.Location = New System.Drawing.Point(0, 131)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(195, MAX_ROW_RETURN_UNVERIFIED)
-        Me.Panel2.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.Panel2.Size = New System.Drawing.Size(195, 15)
+        Me.Panel2.TabIndex = 15
         '
         'LinkLabel1
         '
@@ -712,7 +712,7 @@ Partial Class ucMyPanel
         Me.cb_enable_API.AutoSize = True
         Me.cb_enable_API.Location = New System.Drawing.Point(242, 59)
         Me.cb_enable_API.Name = "cb_enable_API"
-        Me.cb_enable_API.Size = New System.Drawing.Size(MAX_ROW_RETURN_UNVERIFIED, 14)
+        Me.cb_enable_API.Size = New System.Drawing.Size(15, 14)
         Me.cb_enable_API.TabIndex = 13
         Me.cb_enable_API.UseVisualStyleBackColor = True
         '
@@ -923,7 +923,7 @@ Partial Class ucMyPanel
         Me.domain_panelPage.Location = New System.Drawing.Point(0, 126)
         Me.domain_panelPage.Name = "domain_panelPage"
         Me.domain_panelPage.Size = New System.Drawing.Size(249, 20)
-        Me.domain_panelPage.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.domain_panelPage.TabIndex = 15
         '
         'domain_btnBlock
         '
@@ -1084,8 +1084,8 @@ Partial Class ucMyPanel
         Me.mailing_panelPage.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.mailing_panelPage.Location = New System.Drawing.Point(0, 131)
         Me.mailing_panelPage.Name = "mailing_panelPage"
-        Me.mailing_panelPage.Size = New System.Drawing.Size(249, MAX_ROW_RETURN_UNVERIFIED)
-        Me.mailing_panelPage.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.mailing_panelPage.Size = New System.Drawing.Size(249, 15)
+        Me.mailing_panelPage.TabIndex = 15
         '
         'mailing_btnBlock
         '
@@ -1246,8 +1246,8 @@ Partial Class ucMyPanel
         Me.sub_panelPage.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.sub_panelPage.Location = New System.Drawing.Point(0, 131)
         Me.sub_panelPage.Name = "sub_panelPage"
-        Me.sub_panelPage.Size = New System.Drawing.Size(249, MAX_ROW_RETURN_UNVERIFIED)
-        Me.sub_panelPage.TabIndex = MAX_ROW_RETURN_UNVERIFIED
+        Me.sub_panelPage.Size = New System.Drawing.Size(249, 15)
+        Me.sub_panelPage.TabIndex = 15
         '
         'sub_btnBlock
         '
@@ -1405,7 +1405,7 @@ Partial Class ucMyPanel
         Me.unverified_panelPage.Dock = System.Windows.Forms.DockStyle.Top
         Me.unverified_panelPage.Location = New System.Drawing.Point(0, 90)
         Me.unverified_panelPage.Name = "unverified_panelPage"
-        Me.unverified_panelPage.Size = New System.Drawing.Size(249, MAX_ROW_RETURN_UNVERIFIED)
+        Me.unverified_panelPage.Size = New System.Drawing.Size(249, 15)
         Me.unverified_panelPage.TabIndex = 3
         '
         'unverified_panelHdr

@@ -217,7 +217,7 @@ Partial Public Class ucMyPanel
                     & "<salogin>" & XmlEscape(username) & "</salogin>" _
                     & "<sapass>" & XmlEscape(password) & "</sapass>" _
                     & "<offset>" & offsetMailingLists.ToString & "</offset>" _
-                    & "<limit>" & (20).ToString & "</limit>" _
+                    & "<limit>" & MAX_ROW_RETURN_MAILING.ToString & "</limit>" _
                     & "<status>" & XmlEscape(statusTextMailingLists) & "</status>" _
                     & "<match>" & XmlEscape(MailingLists_searchText) & "</match>" _
                     & "<sortfield>" & XmlEscape(MailingLists_sortField) & "</sortfield>" _

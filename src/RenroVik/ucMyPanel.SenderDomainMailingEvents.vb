@@ -723,7 +723,7 @@ Partial Public Class ucMyPanel
     Public Sub InvokeMailingListsMethod()
         hdlDelegate = New ucPageLink.DelegatePassOffset(AddressOf Me.delegateMailing)
 
-        objPageMailingLists = New ucPageLink(hdlDelegate, msgCountMailingLists, 20)
+        objPageMailingLists = New ucPageLink(hdlDelegate, msgCountMailingLists, MAX_ROW_RETURN_MAILING)
 
         mailing_panelPage.Controls.Add(objPageMailingLists)
 

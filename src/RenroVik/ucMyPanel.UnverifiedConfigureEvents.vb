@@ -52,15 +52,16 @@ Partial Public Class ucMyPanel
     End Sub
 
     ''' <summary>
-    ''' 1 means busy, 2 ready, 3 error. Any other value gives "Error: no input!".
+    ''' TRANSFER means busy, COMPLETE ready, CONNECTION_ERROR error. Any other value gives
+    ''' "Error: no input!".
     ''' </summary>
     Private Function statusTransfers(ByVal statusFlag As Integer) As String
         Select Case statusFlag
-            Case 1
+            Case TRANSFER
                 Return "Busy..."
-            Case 2
+            Case COMPLETE
                 Return "Ready."
-            Case 3
+            Case CONNECTION_ERROR
                 Return "Error!"
             Case Else
                 Return "Error: no input!"
@@ -87,7 +88,7 @@ Partial Public Class ucMyPanel
         DisableEnableControlsOnLoadData(False)
         proBar.MarqueeAnimationSpeed = 100
         proBar.Refresh()
-        txtStatus.Text = statusTransfers(1)
+        txtStatus.Text = statusTransfers(TRANSFER)
     End Sub
 
     Private Sub transferComplete(ByRef proBar As ProgressBar, ByRef txtStatus As TextBox)
@@ -115,7 +116,7 @@ Partial Public Class ucMyPanel
         DisableEnableControlsOnLoadData(True)
         proBar.MarqueeAnimationSpeed = 0
         proBar.Refresh()
-        statusTxt = statusTransfers(3)
+        statusTxt = statusTransfers(CONNECTION_ERROR)
         ' The tab's status box sits beside its progress bar.
         proBar.Parent.Controls.OfType(Of TextBox)().First().Text = statusTxt
     End Sub
@@ -125,7 +126,7 @@ Partial Public Class ucMyPanel
         DisableEnableControlsOnLoadData(True)
         proBar.MarqueeAnimationSpeed = 0
         proBar.Refresh()
-        txtStatus.Text = statusTransfers(2)
+        txtStatus.Text = statusTransfers(COMPLETE)
     End Sub
 
     Public Sub SetHooks()
@@ -651,8 +652,8 @@ Partial Public Class ucMyPanel
 
     Public Sub InvokeSendersMethod()
         hdlSendersDelegate = New ucPageLink.DelegatePassOffset(AddressOf delegateSender)
-        ' The senders pager uses a fixed page size of 20.
-        objPageSenders = New ucPageLink(hdlSendersDelegate, msgCountSenders, 20)
+        ' The senders pager uses a fixed page size of MAX_ROW_RETURN_SENDER.
+        objPageSenders = New ucPageLink(hdlSendersDelegate, msgCountSenders, MAX_ROW_RETURN_SENDER)
         sender_panelPage.Controls.Add(objPageSenders)
         m_blnSendersLoaded = True
     End Sub

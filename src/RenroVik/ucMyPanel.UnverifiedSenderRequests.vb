@@ -494,7 +494,7 @@ Partial Public Class ucMyPanel
     Private Sub getSenders()
         ' Pages here are 20 senders, against 15 for unverified messages. The match element is sent
         ' even when it is empty.
-        postText = "xml=<getSenders><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><status>" & XmlEscape(statusTextSenders) & "</status><offset>" & offsetSenders.ToString & "</offset><limit>" & 20.ToString & "</limit><match>" & XmlEscape(senders_searchText) & "</match><sortfield>" & XmlEscape(senders_sortField) & "</sortfield><order>" & XmlEscape(senders_sortOrder) & "</order></getSenders>"
+        postText = "xml=<getSenders><apiKey>" & XmlEscape(apiKey) & "</apiKey><salogin>" & XmlEscape(username) & "</salogin><sapass>" & XmlEscape(password) & "</sapass><status>" & XmlEscape(statusTextSenders) & "</status><offset>" & offsetSenders.ToString & "</offset><limit>" & MAX_ROW_RETURN_SENDER.ToString & "</limit><match>" & XmlEscape(senders_searchText) & "</match><sortfield>" & XmlEscape(senders_sortField) & "</sortfield><order>" & XmlEscape(senders_sortOrder) & "</order></getSenders>"
 
         requestUrl = RENROVIK_API & "getSenders"
         dataSenders = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:getSenders")
