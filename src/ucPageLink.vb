@@ -108,12 +108,10 @@ Public Class ucPageLink
     End Sub
 
     Private Sub ChangeTextCount(ByVal startCount As Integer)
-        ' Increment changes only the ByVal copy and runs before the second argument is read, so
-        ' both Max arguments match and minus 1 gives the value before the increment; 4 yields "4",
-        ' "5", "6".
-        btn1.Text = Math.Max(System.Threading.Interlocked.Increment(startCount), startCount) - 1 & ""
-        btn2.Text = Math.Max(System.Threading.Interlocked.Increment(startCount), startCount) - 1 & ""
-        btn3.Text = Math.Max(System.Threading.Interlocked.Increment(startCount), startCount) - 1 & ""
+        ' The three labels read startCount and the two numbers after it; 4 yields "4", "5", "6".
+        btn1.Text = startCount.ToString()
+        btn2.Text = (startCount + 1).ToString()
+        btn3.Text = (startCount + 2).ToString()
     End Sub
 
     Private Sub CheckDisplayButton()

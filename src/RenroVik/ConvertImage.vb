@@ -22,16 +22,12 @@ Namespace RenroVik
 
         ' Summary: Converts a System.Drawing.Image to an stdole.IPictureDisp object suitable for use with the System.Windows.Forms.AxHost.PictureToImage(System.Drawing.Image) method.
         Public Shared Function ImageToIPicture(ByVal Image As Drawing.Image) As IPictureDisp
-            Dim oPic As IPictureDisp
             ' DirectCast throws InvalidCastException if the returned object does not implement
             ' IPictureDisp.
-            oPic = DirectCast(GetIPictureFromPicture(Image), IPictureDisp)
-            Return oPic
+            Return DirectCast(GetIPictureFromPicture(Image), IPictureDisp)
         End Function
         Public Shared Function IPictureToImage(ByVal Image As IPictureDisp) As Drawing.Image
-            Dim oImage As Drawing.Image
-            oImage = GetPictureFromIPicture(Image)
-            Return oImage
+            Return GetPictureFromIPicture(Image)
         End Function
 
     End Class

@@ -519,7 +519,6 @@ Partial Public Class ucMyPanel
     Private Sub removeSubAddress()
 
         transferStart(Me.sub_progressBar, Me.sub_txtStatus)
-        transferStart(Me.sub_progressBar, Me.sub_txtStatus)
         postText = "xml=<removeSubAddress>" _
         & "<apiKey>" & XmlEscape(apiKey) & "</apiKey>" _
         & "<salogin>" & XmlEscape(username) & "</salogin>" _

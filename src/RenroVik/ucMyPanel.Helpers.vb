@@ -46,7 +46,7 @@ Partial Public Class ucMyPanel
                 sb.Remove(textInput.IndexOf(textDelete), textInput.IndexOf(textNextRef) - textInput.IndexOf(textDelete))
             Else
                 ' Replace removes every occurrence of the marker text itself, not a header block.
-                sb.Replace(X_SA_MPREASON, "").ToString()
+                sb.Replace(X_SA_MPREASON, "")
             End If
 
             ' Keeps textInput in step with sb so the next call's IndexOf offsets match the

@@ -73,7 +73,7 @@ Partial Public Class ucMyPanel
 
         Try
             authEmail()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter an e-mail to Authorise.")
         End Try
 
@@ -88,7 +88,7 @@ Partial Public Class ucMyPanel
 
         Try
             blockSender()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter an e-mail to Authorise.")
         End Try
 
@@ -147,7 +147,7 @@ Partial Public Class ucMyPanel
                 aTimer.Interval = 100R
                 aTimer.Start()
             End If
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
 
             MsgBox("Please select an e-mail first.")
         End Try
@@ -176,7 +176,7 @@ Partial Public Class ucMyPanel
             aTimer.Interval = 100R
             aTimer.Start()
 
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
 
             MsgBox("Please select an e-mail first.")
         End Try
@@ -195,7 +195,7 @@ Partial Public Class ucMyPanel
 
         Try
             removeSender()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter an e-mail to Delete.")
         End Try
 
@@ -517,7 +517,7 @@ Partial Public Class ucMyPanel
             aTimer.Interval = 100R
             aTimer.Start()
 
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
 
             MsgBox("Please select a Domain first.")
         End Try
@@ -533,7 +533,7 @@ Partial Public Class ucMyPanel
 
         Try
             removeDomain()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Domain to remove.")
         End Try
 
@@ -560,7 +560,6 @@ Partial Public Class ucMyPanel
                 aTimer = New System.Timers.Timer
                 AddHandler aTimer.Elapsed, AddressOf Me.OnDomainsBtnBlockTimedEventComplete
                 aTimer.Interval = 100R
-                aTimer.Interval = 100R
                 aTimer.Start()
 
             Else
@@ -569,7 +568,7 @@ Partial Public Class ucMyPanel
                 AddHandler aTimer.Elapsed, AddressOf Me.OnDomainsBtnAuthorizedTimedEventComplete
                 aTimer.Start()
             End If
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
 
             MsgBox("Please select a Domain first.")
         End Try
@@ -584,7 +583,7 @@ Partial Public Class ucMyPanel
 
         Try
             blockDomain()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Domain to block.")
         End Try
 
@@ -600,7 +599,7 @@ Partial Public Class ucMyPanel
 
         Try
             addAuthorizedDomain()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Domain to Authorize.")
         End Try
 
@@ -868,7 +867,7 @@ Partial Public Class ucMyPanel
 
         Try
             addAuthMailingList()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Mailing List to Authorize.")
         End Try
     End Sub
@@ -881,7 +880,7 @@ Partial Public Class ucMyPanel
 
         Try
             blockMailingList()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Mailing List to block.")
         End Try
     End Sub
@@ -919,7 +918,7 @@ Partial Public Class ucMyPanel
 
         Try
             removeMailingList()
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
             MsgBox("Please enter a Mailing List to remove.")
         End Try
     End Sub
@@ -952,7 +951,7 @@ Partial Public Class ucMyPanel
                 aTimer.Interval = 100R
                 aTimer.Start()
             End If
-        Catch NullReferenceException As System.NullReferenceException
+        Catch ex As System.NullReferenceException
 
             MsgBox("Please select a Mailing List first.")
         End Try

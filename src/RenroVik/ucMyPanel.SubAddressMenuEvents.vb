@@ -608,9 +608,7 @@ Namespace RenroVik
         End Sub
 
         Private Sub tbRenroVik_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRenroVik.SelectedIndexChanged
-            Dim iIndex As Integer = tbRenroVik.SelectedIndex
-
-            Select Case iIndex
+            Select Case tbRenroVik.SelectedIndex
 
                 Case 1
                     'Force Focus to occur, otherwise Sender doesn't retain focus on init

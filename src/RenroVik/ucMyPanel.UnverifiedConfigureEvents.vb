@@ -11,9 +11,8 @@ Partial Public Class ucMyPanel
         domain_listview.Items.Clear()
         domain_listview.BeginUpdate()
         Try
-            Dim lvi As ListViewItem
             For Each mydd As dataGetDomains In domainList
-                lvi = domain_listview.Items.Add(mydd.Name)
+                domain_listview.Items.Add(mydd.Name)
             Next
         Catch ex As NullReferenceException
         Finally
@@ -41,9 +40,8 @@ Partial Public Class ucMyPanel
         sub_listview.Items.Clear()
         sub_listview.BeginUpdate()
         Try
-            Dim lvi As ListViewItem
             For Each mysub As dataSubAddresses In subList
-                lvi = sub_listview.Items.Add(mysub.Name)
+                sub_listview.Items.Add(mysub.Name)
             Next
         Catch ex As NullReferenceException
         Finally
@@ -558,8 +556,8 @@ Partial Public Class ucMyPanel
             cb_enable_API.Checked = False
 
             CallVerifyUserExists()
-        Catch ex As Exception 'Name of error in parentheses: "ex"
-            MsgBox(ex.ToString()) ' Name of error in parentheses: "ex"
+        Catch ex As Exception
+            MsgBox(ex.ToString())
         End Try
     End Sub
 

@@ -32,8 +32,6 @@ Partial Public Class ucMyPanel
         Dim byteArray As Byte()
         Dim httpWReq As HttpWebRequest
         Dim stream As Stream = Nothing
-        Dim reader As StreamReader = Nothing
-        Dim writer As StreamWriter = Nothing
 
         Dim xmlResult As DataSet = New DataSet()
         Dim strPostData As String
@@ -69,7 +67,6 @@ Partial Public Class ucMyPanel
             doc.XmlResolver = Nothing
             doc.Load(objHttpWebResponse.GetResponseStream())
             Dim root As XmlNode = doc.DocumentElement
-            reader = New StreamReader(objHttpWebResponse.GetResponseStream())
             ' The name of the document's root element decides the outcome. "error" marks a failure
             ' and "ok" is loaded as data. Anything else is passed through as a one-row message
             ' without setting errorStatus.
