@@ -159,21 +159,21 @@ Public Class ucPageLink
     ''' i is a button index 0 to 2, not a page number; other values change nothing.
     ''' </summary>
     Private Sub SetSelectedPage(ByVal i As Integer, ByVal value As Boolean)
-        Dim page As Font = If(value = True, fontSelected, fontUnSelect)
+        Dim pageFont As Font = If(value = True, fontSelected, fontUnSelect)
         Dim textColor As Color = If(value = True, colorSelected, colorUnSelect)
 
         Select Case i
             Case 0
-                btn1.Font = page : btn1.ForeColor = textColor
+                btn1.Font = pageFont : btn1.ForeColor = textColor
             Case 1
-                btn2.Font = page : btn2.ForeColor = textColor
+                btn2.Font = pageFont : btn2.ForeColor = textColor
             Case 2
-                btn3.Font = page : btn3.ForeColor = textColor
+                btn3.Font = pageFont : btn3.ForeColor = textColor
         End Select
     End Sub
     Private Sub SetSelectPageAll(ByVal value As Boolean)
-        Dim page As Font = If(value = True, fontSelected, fontUnSelect)
-        btn1.Font = page : btn2.Font = page : btn3.Font = page
+        Dim pageFont As Font = If(value = True, fontSelected, fontUnSelect)
+        btn1.Font = pageFont : btn2.Font = pageFont : btn3.Font = pageFont
         Dim textColor As Color = If(value = True, colorSelected, colorUnSelect)
         btn1.ForeColor = textColor : btn2.ForeColor = textColor : btn3.ForeColor = textColor
     End Sub

@@ -26,8 +26,8 @@ Namespace RenroVik
             ' IPictureDisp.
             Return DirectCast(GetIPictureFromPicture(Image), IPictureDisp)
         End Function
-        Public Shared Function IPictureToImage(ByVal Image As IPictureDisp) As Drawing.Image
-            Return GetPictureFromIPicture(Image)
+        Public Shared Function IPictureToImage(ByVal picture As IPictureDisp) As Drawing.Image
+            Return GetPictureFromIPicture(picture)
         End Function
 
     End Class

@@ -85,24 +85,24 @@ Partial Public Class ucMyPanel
             '=== Get all header fields of message
             msg.LoadBody(strTmp)
 
-            Dim m_apartlist As ArrayList
-            m_apartlist = New ArrayList
+            Dim partList As ArrayList
+            partList = New ArrayList
             ' Header fields are read from every part in the list, so a part that carries its own
             ' headers prints them again.
-            msg.GetBodyPartList(m_apartlist)
+            msg.GetBodyPartList(partList)
 
-            Dim m_parts As MimeBody
+            Dim part As MimeBody
 
-            Dim iparts As Integer
+            Dim partIndex As Integer
             '=== Get entities except for Header
-            For iparts = 0 To m_apartlist.Count() - 1
-                m_parts = m_apartlist(iparts)
+            For partIndex = 0 To partList.Count() - 1
+                part = partList(partIndex)
 
                 '// Re-create the Rich Text in the Detail text area
                 '// Populate header fields from 'To' to 'Date'
 
                 '"from:"
-                If m_parts.GetFieldValue("from") <> "" Then
+                If part.GetFieldValue("from") <> "" Then
                     '// Set the project to be written at the end of the Rich Text
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     '// Set Bold Font for fields
@@ -116,11 +116,11 @@ Partial Public Class ucMyPanel
                     ' A font derived from SelectionFont keeps the family and size and changes only
                     ' the style.
                     rhTxtDetail.SelectionFont = New Font(rhTxtDetail.SelectionFont, FontStyle.Regular)
-                    rhTxtDetail.AppendText(m_parts.GetFieldValue("from") & ControlChars.CrLf)
+                    rhTxtDetail.AppendText(part.GetFieldValue("from") & ControlChars.CrLf)
                 End If
 
                 ' "To:"
-                If m_parts.GetFieldValue("to") <> "" Then
+                If part.GetFieldValue("to") <> "" Then
                     '// Set the project to be written at the end of the Rich Text
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     '// Set Bold Font for fields
@@ -130,13 +130,13 @@ Partial Public Class ucMyPanel
                     '// Set Regular Font for fields contents
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     rhTxtDetail.SelectionFont = New Font(rhTxtDetail.SelectionFont, FontStyle.Regular)
-                    rhTxtDetail.AppendText(m_parts.GetFieldValue("to") & ControlChars.CrLf)
+                    rhTxtDetail.AppendText(part.GetFieldValue("to") & ControlChars.CrLf)
 
                 End If
 
 
                 '"Received:"
-                If m_parts.GetFieldValue("date") <> "" Then
+                If part.GetFieldValue("date") <> "" Then
                     '// Set the project to be written at the end of the Rich Text
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     '// Set Bold Font for fields
@@ -147,12 +147,12 @@ Partial Public Class ucMyPanel
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     rhTxtDetail.SelectionFont = New Font(rhTxtDetail.SelectionFont, FontStyle.Regular)
                     ' The extra line feed leaves a blank line after the date.
-                    rhTxtDetail.AppendText(m_parts.GetFieldValue("date") & ControlChars.CrLf & ControlChars.Lf)
+                    rhTxtDetail.AppendText(part.GetFieldValue("date") & ControlChars.CrLf & ControlChars.Lf)
 
                 End If
 
                 '"Subject:"
-                If m_parts.GetFieldValue("subject") <> "" Then
+                If part.GetFieldValue("subject") <> "" Then
                     '// Set the project to be written at the end of the Rich Text
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     '// Set Bold Font for fields
@@ -163,12 +163,12 @@ Partial Public Class ucMyPanel
                     rhTxtDetail.SelectionStart = rhTxtDetail.TextLength
                     rhTxtDetail.SelectionFont = New Font(rhTxtDetail.SelectionFont, FontStyle.Regular)
                     ' The extra line feed leaves a blank line before the body.
-                    rhTxtDetail.AppendText(m_parts.GetFieldValue("subject") & ControlChars.CrLf & ControlChars.Lf)
+                    rhTxtDetail.AppendText(part.GetFieldValue("subject") & ControlChars.CrLf & ControlChars.Lf)
                 End If
 
                 '=== Get Message body excluding html tags
-                If m_parts.GetText <> "" Then
-                    rhTxtDetail.AppendText(Regex.Replace(m_parts.GetText, "<(.|\n)*?>", ""))
+                If part.GetText <> "" Then
+                    rhTxtDetail.AppendText(Regex.Replace(part.GetText, "<(.|\n)*?>", ""))
                 End If
 
             Next
@@ -187,7 +187,7 @@ Partial Public Class ucMyPanel
             ' Order matters: each call measures offsets on strTmp as left by the previous call.
             ' The chain removes each block up to the following marker, so FROM, SUBJECT, DATE and
             ' X_SA_MPREASON stay in the text.
-            StringHelper(sbTmp, strTmp, RERTURN_PATH, X_ORIGINAL_TO)
+            StringHelper(sbTmp, strTmp, RETURN_PATH, X_ORIGINAL_TO)
             StringHelper(sbTmp, strTmp, X_ORIGINAL_TO, DELIVERED_TO)
             StringHelper(sbTmp, strTmp, DELIVERED_TO, RECEIVED)
             StringHelper(sbTmp, strTmp, RECEIVED, FROM)
@@ -195,8 +195,8 @@ Partial Public Class ucMyPanel
             StringHelper(sbTmp, strTmp, MESSAGE_ID, [DATE])
             StringHelper(sbTmp, strTmp, X_SA_POLL_ID, X_SA_USERIDNR)
             StringHelper(sbTmp, strTmp, X_SA_USERIDNR, RECEIVED_SPF)
-            StringHelper(sbTmp, strTmp, RECEIVED_SPF, X_SA_CRIP)
-            StringHelper(sbTmp, strTmp, X_SA_CRIP, X_SA_MPREASON)
+            StringHelper(sbTmp, strTmp, RECEIVED_SPF, X_SA_CTIP)
+            StringHelper(sbTmp, strTmp, X_SA_CTIP, X_SA_MPREASON)
             ' With endOfLine set, only the marker text is stripped and the two marker arguments
             ' are not used.
             StringHelper(sbTmp, strTmp, X_SA_MPREASON, X_SA_MPREASON, True)

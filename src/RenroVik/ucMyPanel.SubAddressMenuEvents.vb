@@ -635,7 +635,7 @@ Namespace RenroVik
         Public Delegate Sub delThreadSafeBlockMailingListCallback(ByRef tmpDS As System.Data.DataSet)
         Public Delegate Sub delThreadSafeBlockSubaddressCallback(ByRef tmpDS As System.Data.DataSet)
         Public Delegate Sub delThreadSafeDeleteMessage(ByRef tmpDS As System.Data.DataSet)
-        Public Delegate Sub delThreadSafeGeSendersCallback()
+        Public Delegate Sub delThreadSafeGetSendersCallback()
         Public Delegate Sub delThreadSafeGetDomainsCallback()
         Public Delegate Sub delThreadSafeGetMailingListsCallback()
         Public Delegate Sub delThreadSafeGetSubAddressesCallback()

@@ -81,7 +81,7 @@ Partial Public Class ucMyPanel
     End Sub
     'delProgressBar delegate
     Private Sub ActivateProgressBar(ByRef proBar As ProgressBar, ByRef txtStatus As TextBox)
-        ' Controls stay disabled until ResetProgressBar or ErrorProgressVar re-enables them.
+        ' Controls stay disabled until ResetProgressBar or ErrorProgressBar re-enables them.
         Me.Cursor = Cursors.WaitCursor
         DisableEnableControlsOnLoadData(False)
         proBar.MarqueeAnimationSpeed = 100
@@ -101,15 +101,15 @@ Partial Public Class ucMyPanel
 
     Private Sub transferError(ByRef proBar As ProgressBar, ByRef statusTxt As String)
         If proBar.InvokeRequired Then
-            Dim d As New delErrorProgressBar(AddressOf ErrorProgressVar)
+            Dim d As New delErrorProgressBar(AddressOf ErrorProgressBar)
             Dim args() As Object = {proBar, statusTxt}
             Me.Invoke(d, args)
         Else
-            ErrorProgressVar(proBar, statusTxt)
+            ErrorProgressBar(proBar, statusTxt)
         End If
     End Sub
     'delErrorProgressBar delegate
-    Private Sub ErrorProgressVar(ByRef proBar As ProgressBar, ByRef statusTxt As String)
+    Private Sub ErrorProgressBar(ByRef proBar As ProgressBar, ByRef statusTxt As String)
         Me.Cursor = Cursors.Default
         DisableEnableControlsOnLoadData(True)
         proBar.MarqueeAnimationSpeed = 0
@@ -221,7 +221,7 @@ Partial Public Class ucMyPanel
         End Try
     End Sub
 
-    Private Sub Handle_TabIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub tbRenroVik_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles tbRenroVik.Click
         ' This handles Click, so clicking any tab while unconfigured runs the check and selects
         ' the Configure tab again.

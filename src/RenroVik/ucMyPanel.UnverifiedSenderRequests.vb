@@ -497,7 +497,7 @@ Partial Public Class ucMyPanel
         dataSenders = RetriveDataFromServer(postText, requestUrl, sStatusTextCurrent, sender_progressbar, "Sender:getSenders")
 
         ' call to the custom delegate
-        Dim getSendersCallback As New delThreadSafeGeSendersCallback(AddressOf handleGetSendersData)
+        Dim getSendersCallback As New delThreadSafeGetSendersCallback(AddressOf handleGetSendersData)
         Me.Invoke(getSendersCallback)
 
     End Sub

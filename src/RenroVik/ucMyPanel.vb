@@ -30,7 +30,7 @@ Partial Public Class ucMyPanel
     Private m_objHook As KeyboardHook
 
     'Mail header field names
-    Private Const RERTURN_PATH As String = "Return-Path:"
+    Private Const RETURN_PATH As String = "Return-Path:"
     ''' <summary>
     ''' Each header name keeps its trailing colon, so any comparison made with these constants
     ''' includes the colon as well.
@@ -47,7 +47,7 @@ Partial Public Class ucMyPanel
     Private Const X_SA_POLL_ID As String = "X-SA-Poll-Id:"
     Private Const X_SA_USERIDNR As String = "X-SA-USERIDNR:"
     Private Const RECEIVED_SPF As String = "Received-SPF:"
-    Private Const X_SA_CRIP As String = "X-SA-CTIP:"
+    Private Const X_SA_CTIP As String = "X-SA-CTIP:"
     Private Const X_SA_MPREASON As String = "X-SA-MPREASON:"
 
     'Constants declare string to be displayed in text-box 
