@@ -343,8 +343,6 @@ Namespace RenroVik
         ''' Check the argument order at call sites.
         ''' </summary>
         Public Sub New(ByVal api_key As String, ByVal username As String, ByVal password As String, ByVal status As eStatus, ByVal offset As String, ByVal limit As String, ByVal match As String, ByVal sort_field As eSortFieldType, ByVal order As eOrderType)
-            MyBase.New()
-
             m_strApiKey = api_key
             m_strUsername = username
             m_strPassword = password
@@ -700,13 +698,10 @@ Namespace RenroVik
         End Property
 #End Region
 
-        ''' <summary>
-        ''' The headerform argument fills HeaderFrom.
-        ''' </summary>
-        Public Sub New(ByVal messageid As String, ByVal deletedflag As Boolean, ByVal headerform As String, ByVal headerto As String, ByVal headersubject As String, ByVal created As String, ByVal senderemail As String)
+        Public Sub New(ByVal messageid As String, ByVal deletedflag As Boolean, ByVal headerfrom As String, ByVal headerto As String, ByVal headersubject As String, ByVal created As String, ByVal senderemail As String)
             m_strMessageID = messageid
             m_boolDeletedFlag = deletedflag
-            m_strHeaderFrom = headerform
+            m_strHeaderFrom = headerfrom
             m_strHeaderTo = headerto
             m_strHeaderSubject = headersubject
             m_dateCreated = created

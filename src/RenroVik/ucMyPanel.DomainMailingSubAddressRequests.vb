@@ -10,17 +10,6 @@ Namespace RenroVik
 Partial Public Class ucMyPanel
     Inherits UserControl
 
-
-    'Search fields
-
-
-    'SearchStrings
-    'Domains
-
-    'MailingLists
-
-    'SubAddresses
-
     ' Domains
     Private Sub getDomains()
 

@@ -15,11 +15,6 @@ Namespace RenroVik
 Partial Public Class ucMyPanel
     Inherits System.Windows.Forms.UserControl
 
-
-#Region "Friend WithEvents variables"
-
-#End Region
-
 #Region "IsValid Email"
 
     Public Function IsValidEmail(ByVal strIn As String) As Boolean

@@ -17,10 +17,6 @@ Namespace RenroVik
     Partial Public Class ucMyPanel
         Inherits System.Windows.Forms.UserControl
 
-        'Data Grid Values
-
-        'Data Offsets
-
         Enum ePageNavigator
             Unverified
             Sender

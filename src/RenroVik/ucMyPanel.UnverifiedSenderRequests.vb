@@ -8,14 +8,6 @@ Namespace RenroVik
 Partial Public Class ucMyPanel
     Inherits System.Windows.Forms.UserControl
 
-#Region " Private Declarations "
-
-    '' Declaration of a timer to allow the program to function whilst a web request is being made in RetriveDataFromServer()
-
-    ' global declarations
-
-#End Region
-
 #Region " Private Functions "
 
     '-----------------------------------------------------------------------------
